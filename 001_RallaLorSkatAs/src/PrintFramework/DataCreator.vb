@@ -1,0 +1,77 @@
+Imports System.Xml
+Imports System.Data
+
+Namespace PrintFramework
+
+Public Class DataCreator
+    Private xml As XmlDocument
+    Private root As XmlElement
+
+    Public Sub New()
+        xml = New XmlDocument()
+        root = xml.CreateNode(XmlNodeType.Element, "data", "")
+        xml.AppendChild(root)
+    End Sub
+
+    Public Function ToXml() As System.Xml.XmlDocument
+        Return xml
+    End Function
+
+    Public Sub Save(ByVal Filename As String)
+        xml.Save(Filename)
+    End Sub
+
+    Public Sub AddString(ByVal Key As String, ByVal Value As String)
+        ' Key must be a valid XML element name, or creation throws.
+        Dim node As XmlNode = xml.CreateNode(XmlNodeType.Element, Key, "")
+        node.InnerText = Value
+
+        root.AppendChild(node)
+    End Sub
+
+    Public Sub AddDataTable(ByVal DT As DataTable, ByVal TableName As String)
+        Dim x As New DataSet()
+        x.DataSetName = "tabledata"
+        Dim table As DataTable = DT
+        ' A DataTable can belong to only one DataSet, and adding one that already belongs
+        ' elsewhere throws, so such a table is copied first.
+        If table.DataSet IsNot Nothing Then table = DT.Copy()
+        table.TableName = "element"
+        x.Tables.Add(table)
+
+        Dim up, down As XmlNode
+        down = xml.CreateElement(TableName)
+        ' Yields tabledata wrapping one element node per row.
+        down.InnerXml = x.GetXml
+
+        up = xml.CreateElement("tablemeta")
+        Dim meta As XmlNode
+        meta = xml.CreateElement("columns")
+        meta.InnerXml = DT.Columns.Count
+        up.AppendChild(meta)
+
+        meta = xml.CreateElement("rows")
+        meta.InnerXml = DT.Rows.Count
+        up.AppendChild(meta)
+        meta = xml.CreateElement("filled")
+        If DT.Rows.Count > 0 Then
+            meta.InnerXml = "true"
+        Else
+            meta.InnerXml = "false"
+        End If
+        up.AppendChild(meta)
+
+        ' The tablemeta summary becomes the first child, ahead of the tabledata.
+        down.InsertBefore(up, down.FirstChild)
+        root.AppendChild(down)
+    End Sub
+
+    Public Sub AddDataSet(ByVal DS As DataSet)
+        For Each DT As DataTable In DS.Tables
+            AddDataTable(DT, DT.TableName)
+        Next
+    End Sub
+
+End Class
+
+End Namespace

@@ -1,0 +1,5 @@
+Imports sxpFramework.Base.DB
+Partial Public Class SkatAsModule
+
+
+End Class
