@@ -1,3 +1,5 @@
+Imports System.Windows.Forms
+
 Partial Public Class SkatAsGUI
 
 End Class

@@ -1,5 +1,0 @@
-Imports System.Windows.Forms
-
-Partial Public Class SkatAsGUI
-
-End Class
