@@ -1,7 +1,7 @@
 Imports System
 Imports System.IO
 Imports System.Data
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Reflection
 
 Public Class DataAccess
