@@ -68,10 +68,10 @@ namespace RallaLor.Framework.Controls
                         return s;
 
                     case calderixTextbox.DataTypes.Decimal:
-                        return this.Value == null ? s : ((decimal)this.Value).ToString(mFormatString);
+                        return this.Value == null ? s : ((decimal)this.Value).ToString(mFormatString, Constants.Culture);
 
                     case calderixTextbox.DataTypes.Int:
-                        return this.Value == null ? s : ((int)this.Value).ToString(mFormatString);
+                        return this.Value == null ? s : ((int)this.Value).ToString(mFormatString, Constants.Culture);
 
                     default:
                         return s;

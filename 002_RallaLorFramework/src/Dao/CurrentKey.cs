@@ -23,6 +23,7 @@ namespace RallaLor.Framework.Dao
 
         #region Properties
        
+        [Persistent]
         public System.String Entity
         {
             get
@@ -47,6 +48,7 @@ namespace RallaLor.Framework.Dao
             }
         } 
        
+        [Persistent]
         public System.Int32 CurrentValue
         {
             get

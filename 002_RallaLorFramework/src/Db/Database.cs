@@ -3,7 +3,7 @@ using System.IO;
 using System.Collections.Generic;
 using System.Text;
 using System.Data;
-using System.Data.OleDb;
+using OleDb;
 using System.Reflection;
 using RallaLor.Framework.Exceptions;
 using RallaLor.Framework.Dao;
@@ -590,7 +590,7 @@ namespace RallaLor.Framework.Db
                 sqlString.Append(" SET ");
 
                 daoToSave.ModifiedBy = "SYSTEM";
-                daoToSave.ModifiedAt = DateTime.Now;
+                daoToSave.ModifiedAt = new DateTime(DateTime.Now.Ticks / TimeSpan.TicksPerSecond * TimeSpan.TicksPerSecond); // whole seconds, as stored
 
                 // Search the Haschanged-Attribute 
                 foreach (PropertyInfo hasBeenSetPropertyInfo in daoToSave.GetType().GetProperties())
@@ -899,7 +899,7 @@ namespace RallaLor.Framework.Db
 
             daoToSave.OID = Guid.NewGuid();
             daoToSave.CreatedBy = "SYSTEM";
-            daoToSave.CreatedAt = DateTime.Now;
+            daoToSave.CreatedAt = new DateTime(DateTime.Now.Ticks / TimeSpan.TicksPerSecond * TimeSpan.TicksPerSecond); // whole seconds, as stored
             daoToSave.ModifiedBy = "SYSTEM";
             daoToSave.ModifiedAt = daoToSave.CreatedAt;
 

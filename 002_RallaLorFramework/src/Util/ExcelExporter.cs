@@ -230,7 +230,7 @@ namespace RallaLor.Framework.Util
 
             /// <summary>
             /// Walks the path one segment per call: "A.B.C" reads A, then recurses with "B.C", then
-            /// reads B and returns it as nextVo.
+            /// reads B and returns its C.
             /// </summary>
             private object GetDeepDaoAttribute(string valueMember, object vo)
             {
@@ -241,9 +241,7 @@ namespace RallaLor.Framework.Util
                 {
                     return GetDeepDaoAttribute(valueMember, nextVo);
                 }
-                // Reached with the last segment still in valueMember; that final property is not
-                // read here, so the object of the second-to-last segment is returned.
-                return nextVo;
+                return nextVo.GetType().GetProperty(valueMember).GetValue(nextVo, null);
             }
         }
 

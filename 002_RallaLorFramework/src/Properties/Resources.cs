@@ -1,0 +1,9 @@
+namespace RallaLor.Framework.Properties
+{
+    /// <summary>
+    /// Ressourcen der Bibliothek; bisher gibt es keine.
+    /// </summary>
+    internal class Resources
+    {
+    }
+}
