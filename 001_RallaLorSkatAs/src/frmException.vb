@@ -9,4 +9,8 @@ Public Class frmException
         InitializeComponent()
     End Sub
 
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+
 End Class
