@@ -274,7 +274,9 @@ Public Class frmEditResult
         ' The player 4 boxes sit inside the panel, so the loop over Me.Controls does not reach
         ' them.
         For Each MyControl In pnlPlayer4.Controls
-            CType(MyControl, TextBox).Text = ""
+            If Not CType(MyControl, TextBox).ReadOnly Then
+                CType(MyControl, TextBox).Text = ""
+            End If
         Next
 
         For Spieler = 1 To 4

@@ -451,6 +451,7 @@ Public Class frmTourney
                 PlayerRow = CType(ResultRow(0), dsSkatAs.ResultsRow)
                 PlayerRow.TableNumber = CountTables
                 PlayerRow.TablePosition = TablePosition
+                PlayerRow.Writer = False
             Next
         Next
 
@@ -471,6 +472,7 @@ Public Class frmTourney
                 PlayerRow = CType(ResultRow(0), dsSkatAs.ResultsRow)
                 PlayerRow.TableNumber = CountTables
                 PlayerRow.TablePosition = TablePosition
+                PlayerRow.Writer = False
             Next
         Next
 

@@ -34,6 +34,7 @@ Public MustInherit Class SkatAsTest
     Protected Function WithDialogs(ByVal Action As Action, ByVal Answer As Action(Of Form)) As List(Of String)
         Dim Seen As New List(Of Form)
         Dim Texts As New List(Of String)
+        Dim Failure As Exception = Nothing
         Dim Timer As New Windows.Forms.Timer
         Timer.Interval = 50
         AddHandler Timer.Tick, Sub()
@@ -46,7 +47,15 @@ Public MustInherit Class SkatAsTest
                                            ' Answered after the tick: mono fires no tick while one runs, so a window
                                            ' that the answer opens would never be answered.
                                            Dim Current As Form = Window
-                                           Window.BeginInvoke(Sub() Answer(Current))
+                                           Window.BeginInvoke(Sub()
+                                                                  Try
+                                                                      Answer(Current)
+                                                                  Catch ex As Exception
+                                                                      ' The window is closed so that the test fails instead of hanging.
+                                                                      If Failure Is Nothing Then Failure = ex
+                                                                      Current.Close()
+                                                                  End Try
+                                                              End Sub)
                                            Exit For
                                        End If
                                    Next
@@ -58,6 +67,7 @@ Public MustInherit Class SkatAsTest
             Timer.Stop()
             Timer.Dispose()
         End Try
+        If Failure IsNot Nothing Then Throw New InvalidOperationException("A dialog could not be answered: " & Failure.Message, Failure)
         Return Texts
     End Function
 
