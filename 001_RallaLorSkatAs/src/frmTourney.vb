@@ -451,7 +451,6 @@ Public Class frmTourney
                 PlayerRow = CType(ResultRow(0), dsSkatAs.ResultsRow)
                 PlayerRow.TableNumber = CountTables
                 PlayerRow.TablePosition = TablePosition
-                PlayerRow.Writer = False
             Next
         Next
 
@@ -472,7 +471,6 @@ Public Class frmTourney
                 PlayerRow = CType(ResultRow(0), dsSkatAs.ResultsRow)
                 PlayerRow.TableNumber = CountTables
                 PlayerRow.TablePosition = TablePosition
-                PlayerRow.Writer = False
             Next
         Next
 

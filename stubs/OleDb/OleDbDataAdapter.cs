@@ -46,6 +46,7 @@ namespace OleDb
 
         /// <summary>
         /// The connection is opened here (not by the adapter) so that foreign keys are enforced.
+        /// JetYesNo is added here, after the command builder's handler that writes the command.
         /// </summary>
         public int Update(DataTable dataTable)
         {
@@ -71,7 +72,7 @@ namespace OleDb
         /// </summary>
         private static void JetYesNo(object sender, RowUpdatingEventArgs e)
         {
-            if (e.Command == null) return;
+            if (e.Command == null) return; // a row the command builder skips
             foreach (DbParameter parameter in e.Command.Parameters)
             {
                 if (parameter.Value is bool)
