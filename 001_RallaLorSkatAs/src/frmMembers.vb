@@ -455,7 +455,7 @@ Public Class frmMembers
     End Sub
 
     Private Sub cmMembersSetDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmMembersSetDefault.Click
-        Settings.SetColumnWidths(lsvMembers, CStr(Settings.GetDefault("CLNfrmMembersMember")))
+        Settings.SetColumnWidths(lsvMembers, CStr(Settings.GetDefault("CLNfrmMembersMembers")))
 
     End Sub
 

@@ -17,7 +17,7 @@ Public Class frmOptions
 
     Private xml As New XMLConfigEditor()
 
-    Private Sub color_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub color_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles color1.Click, color2.Click
         Dim clicked As PictureBox = sender
         ' Seeding the dialog with the current colour means Cancel returns that same colour, so the
         ' box keeps it without checking the result.
@@ -26,7 +26,7 @@ Public Class frmOptions
         clicked.BackColor = ColorDia.Color
     End Sub
 
-    Private Sub btnColorStandard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnColorStandard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnColorStandard.Click
         ' Reset to default colors
         color1.BackColor = ColorChanger.FirstColorDefault
         color2.BackColor = ColorChanger.SecondColorDefault
