@@ -8,7 +8,8 @@ Partial Public Class frmPlayers
                 components.Dispose()
             End If
         End If
-        mInstances -= 1
+        ' Mono disposes a closed MDI child twice; only the first call counts.
+        If Not IsDisposed Then mInstances -= 1
         MyBase.Dispose(disposing)
     End Sub
 

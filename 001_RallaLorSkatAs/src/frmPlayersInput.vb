@@ -86,7 +86,8 @@ Partial Public Class frmPlayersInput
         Dim item As System.Windows.Forms.IDataObject
         item = Clipboard.GetDataObject()
 
-        If item.GetDataPresent(DataFormats.Text) Then
+        ' Mono gives Nothing for an empty clipboard.
+        If Not item Is Nothing AndAlso item.GetDataPresent(DataFormats.Text) Then
             Dim clipData As String
             Dim arLines() As String
             Dim arCells() As String

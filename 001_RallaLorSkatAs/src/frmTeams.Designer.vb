@@ -15,7 +15,8 @@ Partial Public Class frmTeams
         End If
 
         'Instanzenanzahl vermindern
-        mInstances -= 1
+        ' Mono disposes a closed MDI child twice; only the first call counts.
+        If Not IsDisposed Then mInstances -= 1
 
         MyBase.Dispose(disposing)
     End Sub

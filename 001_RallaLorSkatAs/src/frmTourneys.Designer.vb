@@ -10,7 +10,8 @@ Partial Class frmTourneys
                 components.Dispose()
             End If
         End If
-        mInstances -= 1
+        ' Mono disposes a closed MDI child twice; only the first call counts.
+        If Not IsDisposed Then mInstances -= 1
         MyBase.Dispose(disposing)
     End Sub
 
