@@ -8,7 +8,7 @@ Public Class frmMembers
     Private DClick As Boolean ' keep track of a doubleclick, if true drag and drop won't work
 
     ' Anzahl Vierer-Tische manuell (-1 = automatisch)
-    Private Property ViererManuell() As Integer
+    Friend Property ViererManuell() As Integer
         Get
             ' -1 stands for automatic. In manual mode the spinner's value is returned.
             If chkManuellVierer.Checked = True Then

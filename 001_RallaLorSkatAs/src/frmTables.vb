@@ -574,7 +574,10 @@ Public Class frmTables
         Next
         FillFreePlayers()
         FillTables()
-        lsvPlayers.Items.Clear()
+        ' The rebuilt list has new table items; the first is shown, as on load, so lsvPlayers.Tag
+        ' names one of them.
+        lsvTables.Items(0).Selected = True
+        FillPlayers(1)
 
     End Sub
 

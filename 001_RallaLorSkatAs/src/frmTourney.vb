@@ -575,6 +575,8 @@ Public Class frmTourney
     Private Sub Members(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMembers.Click, mnuMembers.Click
         Dim dlg As New frmMembers
         If dlg.ShowDialog(Tourney_GUID) = DialogResult.OK Then
+            ' The dialog may have changed the tourney's number of tables of four.
+            ViererManuell = dlg.ViererManuell
             ' FillTables runs first so that PlayersCount reflects the new selection before it is
             ' checked.
             FillTables()

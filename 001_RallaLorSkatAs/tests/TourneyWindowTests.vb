@@ -207,30 +207,38 @@ Public Class TourneyWindowTests
     ''' </summary>
     <Fact>
     Public Sub ParticipantsAreSeatedRandomly()
-        NewTourney(10)
+        NewTourney(12)
         Dim Window As frmTourney = OpenTourney()
-        Dim AddFive As Action(Of Form) = Sub(Dialog As Form)
-                                             If TypeOf Dialog Is frmMembers Then
-                                                 With CType(Dialog, frmMembers)
-                                                     For i As Integer = 0 To 4
-                                                         .lsvPlayers.Items(i).Selected = True
-                                                     Next
-                                                     .btnAdd.PerformClick()
-                                                     .btnOK.PerformClick()
-                                                 End With
-                                             ElseIf Dialog.Text = "Tischzuordnung" Then
-                                                 Press("No")(Dialog)
-                                             Else
-                                                 Press("OK")(Dialog)
-                                             End If
-                                         End Sub
+        Dim Pass As Integer = 0
+        ' First five players (too few), then the other seven with no table of four chosen by hand.
+        Dim Choose As Action(Of Form) = Sub(Dialog As Form)
+                                            If TypeOf Dialog Is frmMembers Then
+                                                Pass += 1
+                                                With CType(Dialog, frmMembers)
+                                                    For i As Integer = 0 To If(Pass = 1, 4, 6)
+                                                        .lsvPlayers.Items(i).Selected = True
+                                                    Next
+                                                    .btnAdd.PerformClick()
+                                                    If Pass = 2 Then
+                                                        .chkManuellVierer.Checked = True
+                                                        .numAnzahlViererManuell.Value = 0
+                                                    End If
+                                                    .btnOK.PerformClick()
+                                                End With
+                                            ElseIf Dialog.Text = "Tischzuordnung" Then
+                                                Press("No")(Dialog)
+                                            Else
+                                                Press("OK")(Dialog)
+                                            End If
+                                        End Sub
 
-        Assert.Equal(New String() {"Teilnehmer wählen", "Teilnehmerauswahl"}, WithDialogs(AddressOf Window.btnMembers.PerformClick, AddFive).ToArray)
+        Assert.Equal(New String() {"Teilnehmer wählen", "Teilnehmerauswahl"}, WithDialogs(AddressOf Window.btnMembers.PerformClick, Choose).ToArray)
         Assert.Empty(Window.lsvSeries.Items)
-        Assert.Equal(New String() {"Teilnehmer wählen", "Tischzuordnung"}, WithDialogs(AddressOf Window.btnMembers.PerformClick, AddFive).ToArray)
+        Assert.Equal(New String() {"Teilnehmer wählen", "Tischzuordnung"}, WithDialogs(AddressOf Window.btnMembers.PerformClick, Choose).ToArray)
 
-        AssertSeating(Results(1), 1, 2)
-        Assert.Equal(3, Window.lsvSeries.Items.Count)
+        ' The number of tables of four just chosen counts, not the one the window opened with.
+        AssertSeating(Results(1), 0, 4)
+        Assert.Equal(4, Window.lsvSeries.Items.Count)
         Assert.True(Window.btnEditResults.Enabled)
         Window.Close()
     End Sub
