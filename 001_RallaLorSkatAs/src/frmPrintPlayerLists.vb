@@ -474,12 +474,16 @@ Public Class frmPrintPlayerLists
     End If
 
     ' Druckvorschau-Dialog erzeugen
+    ' Mono's preview leaves its own print controller on the document, so a later print would only
+    ' preview again: the document gets its controller back afterwards.
+    Dim Controller As PrintController = Me.m_pd.PrintController
     With New PrintPreviewDialog
       .Document = Me.m_pd
       .Icon = Me.Icon
       .WindowState = FormWindowState.Maximized
       .ShowDialog(Me)
     End With
+    Me.m_pd.PrintController = Controller
   End Sub
 
   Private Sub btnChoosePrinter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChoosePrinter.Click

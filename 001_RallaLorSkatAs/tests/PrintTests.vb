@@ -119,9 +119,20 @@ Public Class PrintTests
         Dim Form As New frmPrintPlayerLists
         Dim Seen As New List(Of String)
         Dim Titles As List(Of String) = Nothing
+        ' The preview is closed once it has drawn its pages, as a user would close it.
+        Dim Previewed As Boolean = False
+        AddHandler CType(GetType(frmPrintPlayerLists).GetField("m_pd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), Drawing.Printing.PrintDocument).EndPrint, Sub() Previewed = True
         Dim Printed As List(Of PdfReader) = Printer(Sub() Titles = WithDialogs(Sub() Form.ShowDialog(Tourney_GUID, 1, "Herbstpokal", "Serie 1"),
                                                                                  Sub(Window As Form)
-                                                                                     If Window IsNot Form Then Seen.Add(Window.GetType.Name) : Window.Close() : Return
+                                                                                     If Window IsNot Form Then
+                                                                                         Dim Deadline As Date = Now.AddSeconds(10)
+                                                                                         Do Until Previewed OrElse Now > Deadline
+                                                                                             Application.DoEvents()
+                                                                                         Loop
+                                                                                         Seen.Add(Window.GetType.Name & " " & Previewed)
+                                                                                         Window.Close()
+                                                                                         Return
+                                                                                     End If
                                                                                      Seen.Add(Form.cboPrinters.Text)
                                                                                      Seen.Add(Form.radAll.Checked.ToString)
                                                                                      Form.btnPreview.PerformClick()
@@ -129,7 +140,7 @@ Public Class PrintTests
                                                                                  End Sub))
         ' the preview opens over the dialog
         Assert.Equal({"Spiellisten drucken", ""}, Titles)
-        Assert.Equal({"PDF", "True", "PrintPreviewDialog"}, Seen)
+        Assert.Equal({"PDF", "True", "PrintPreviewDialog True"}, Seen)
         ' one sheet per table
         Assert.Equal(2, Assert.Single(Printed).NumberOfPages)
     End Sub
@@ -229,7 +240,8 @@ Public Class PrintTests
             Dim Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim Queue As String = Lpstat.StandardOutput.ReadToEnd()
             Lpstat.WaitForExit()
-            If Queue.Trim = "" Then Exit Do
+            ' The job may reach the queue a little after Action returns.
+            If Queue.Trim = "" AndAlso Directory.GetFiles(Folder).Length > Before.Count Then Exit Do
         Loop While Now < Deadline
         Dim Printed As New List(Of PdfReader)
         For Each File As String In Directory.GetFiles(Folder)
