@@ -18,29 +18,6 @@ Public Class DatabaseTests
         Return WithDialogs(Action, Press("OK"))
     End Function
 
-    Private Shared Function AddTourney(ByVal Name As String) As Guid
-        Dim Tourneys As New dsSkatAs.TourneysDataTable
-        Dim Tourney As dsSkatAs.TourneysRow = Tourneys.NewTourneysRow()
-        Tourney.Tourney_GUID = Guid.NewGuid()
-        Tourney.Name = Name
-        Tourney.TourneyDate = New Date(2008, 12, 24, 18, 30, 0)
-        Tourneys.AddTourneysRow(Tourney)
-        DataAccess.UpdateTourneyDT(Tourneys)
-        Return Tourney.Tourney_GUID
-    End Function
-
-    Private Shared Function AddPlayer(ByVal FirstName As String) As Guid
-        Dim Players As New dsSkatAs.PlayersDataTable
-        Dim Player As dsSkatAs.PlayersRow = Players.NewPlayersRow()
-        Player.Player_GUID = Guid.NewGuid()
-        Player.FirstName = FirstName
-        Player.LastName = "Alt"
-        Player.Birthdate = New Date(1970, 5, 6)
-        Players.AddPlayersRow(Player)
-        DataAccess.UpdatePlayerDT(Players)
-        Return Player.Player_GUID
-    End Function
-
     Private Shared Sub AddResult(ByVal Results As dsSkatAs.ResultsDataTable, ByVal Tourney_GUID As Guid, ByVal Player_GUID As Guid, ByVal Series As Object, ByVal TableNumber As Object)
         Dim Result As dsSkatAs.ResultsRow = Results.NewResultsRow()
         Result.Result_GUID = Guid.NewGuid()
@@ -76,7 +53,7 @@ Public Class DatabaseTests
                 Dim DBSystem As DataTable = DataAccess.GetDT("SELECT * FROM DBSystem")
                 DBSystem.Rows.Add(1)
                 DataAccess.UpdateDT("SELECT * FROM DBSystem", DBSystem)
-                AddTourney("Altes Turnier")
+                AddTourney("Altes Turnier", New Date(2008, 12, 24, 18, 30, 0))
 
                 DataAccess.ConString = DataAccess.ConStringTemplate.Replace("@@", OldFile)
             End Sub)
@@ -90,7 +67,7 @@ Public Class DatabaseTests
     Public Sub PlayersAndTourneysRoundTrip()
         Assert.Empty(MessageBoxes(
             Sub()
-                Dim Player_GUID As Guid = AddPlayer("Anna")
+                Dim Player_GUID As Guid = AddPlayer("Alt", "Anna", New Date(1970, 5, 6))
                 Dim Players As dsSkatAs.PlayersDataTable = DataAccess.GetPlayerDT("SELECT * FROM Players")
                 Players(0).City = "Ulm"
                 DataAccess.UpdatePlayerDT(Players)
@@ -100,7 +77,7 @@ Public Class DatabaseTests
                 Assert.Equal(New Date(1970, 5, 6), Player.Birthdate)
                 Assert.Null(DataAccess.PlayerLookUp(Guid.NewGuid()))
 
-                Dim Tourney_GUID As Guid = AddTourney("Pokal")
+                Dim Tourney_GUID As Guid = AddTourney("Pokal", New Date(2008, 12, 24, 18, 30, 0))
                 Dim Tourneys As dsSkatAs.TourneysDataTable = DataAccess.GetTourneyDT("SELECT * FROM Tourneys")
                 Assert.Equal(-1, Tourneys(0).QuadTables)
                 Tourneys(0).QuadTables = 3
@@ -119,10 +96,10 @@ Public Class DatabaseTests
         Dim Players As dsSkatAs.PlayersDataTable = Nothing
         Dim Shown As List(Of String) = MessageBoxes(
             Sub()
-                InTourney = AddPlayer("Anna")
-                AddPlayer("Bernd")
+                InTourney = AddPlayer("Alt", "Anna", New Date(1970, 5, 6))
+                AddPlayer("Alt", "Bernd")
                 Dim Results As New dsSkatAs.ResultsDataTable
-                AddResult(Results, AddTourney("Pokal"), InTourney, 1, 1)
+                AddResult(Results, AddTourney("Pokal", New Date(2008, 12, 24, 18, 30, 0)), InTourney, 1, 1)
                 DataAccess.UpdateResultDT(Results)
 
                 Players = DataAccess.GetPlayerDT("SELECT * FROM Players")
@@ -144,9 +121,9 @@ Public Class DatabaseTests
     Public Sub SeriesAndTableCount()
         Assert.Empty(MessageBoxes(
             Sub()
-                Dim Player_GUID As Guid = AddPlayer("Anna")
-                Dim Tourney_GUID As Guid = AddTourney("Pokal")
-                Dim Other As Guid = AddTourney("Andere")
+                Dim Player_GUID As Guid = AddPlayer("Alt", "Anna", New Date(1970, 5, 6))
+                Dim Tourney_GUID As Guid = AddTourney("Pokal", New Date(2008, 12, 24, 18, 30, 0))
+                Dim Other As Guid = AddTourney("Andere", New Date(2008, 12, 24, 18, 30, 0))
                 Dim Results As New dsSkatAs.ResultsDataTable
                 AddResult(Results, Tourney_GUID, Player_GUID, 1, 1)
                 AddResult(Results, Tourney_GUID, Player_GUID, 1, 2)

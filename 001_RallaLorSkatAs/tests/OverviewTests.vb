@@ -56,7 +56,7 @@ Public Class OverviewTests
         Dim Overview As New frmOverview
         Overview.Show()
         Try
-            Assert.Equal(New String() {"Herbstturnier", New Date(2024, 10, 12).ToShortDateString}, Texts(Overview.lsvTourney.Items(0)))
+            Assert.Equal(New String() {"Herbstturnier", New Date(2024, 10, 12).ToShortDateString}, SubItemTexts(Overview.lsvTourney.Items(0)))
             Overview.lsvTourney.Items(0).Selected = True
             RaiseClick(Overview.lsvTourney)
 
@@ -144,17 +144,9 @@ Public Class OverviewTests
         RaiseClick(Overview.trvShow)
         Dim Rows As New List(Of String())
         For Each Item As ListViewItem In Overview.lsvResults.Items
-            Rows.Add(Texts(Item))
+            Rows.Add(SubItemTexts(Item))
         Next
         Return Rows
-    End Function
-
-    Private Shared Function Texts(ByVal Item As ListViewItem) As String()
-        Dim Result As New List(Of String)
-        For Each SubItem As ListViewItem.ListViewSubItem In Item.SubItems
-            Result.Add(SubItem.Text)
-        Next
-        Return Result.ToArray
     End Function
 
     Private Shared Function NodeTexts(ByVal Node As TreeNode) As String()

@@ -311,31 +311,6 @@ Public Class PlayersTests
 
 #Region " Hilfsmittel "
 
-    Friend Shared Function AddPlayer(ByVal LastName As String, Optional ByVal FirstName As String = "", Optional ByVal Birthdate As Date = Nothing) As Guid
-        Dim Players As New dsSkatAs.PlayersDataTable
-        Dim Player As dsSkatAs.PlayersRow = Players.NewPlayersRow
-        Player.Player_GUID = Guid.NewGuid
-        Player.LastName = LastName
-        Player.FirstName = FirstName
-        If Birthdate <> Nothing Then Player.Birthdate = Birthdate
-        Players.AddPlayersRow(Player)
-        DataAccess.UpdatePlayerDT(Players)
-        Return Player.Player_GUID
-    End Function
-
-    Friend Shared Function AddTourney(ByVal Name As String, Optional ByVal TourneyDate As Date = Nothing) As Guid
-        Dim Tourneys As New dsSkatAs.TourneysDataTable
-        Dim Tourney As dsSkatAs.TourneysRow = Tourneys.NewTourneysRow
-        Tourney.Tourney_GUID = Guid.NewGuid
-        Tourney.Name = Name
-        Tourney.Remark = ""
-        Tourney.Location = ""
-        If TourneyDate <> Nothing Then Tourney.TourneyDate = TourneyDate
-        Tourneys.AddTourneysRow(Tourney)
-        DataAccess.UpdateTourneyDT(Tourneys)
-        Return Tourney.Tourney_GUID
-    End Function
-
     ''' <summary>
     ''' The player's start in series 1 of the tourney.
     ''' </summary>

@@ -27,6 +27,42 @@ Public MustInherit Class SkatAsTest
         Return File
     End Function
 
+    Protected Shared Function AddPlayer(ByVal LastName As String, Optional ByVal FirstName As String = "", Optional ByVal Birthdate As Date = Nothing) As Guid
+        Dim Players As New dsSkatAs.PlayersDataTable
+        Dim Player As dsSkatAs.PlayersRow = Players.NewPlayersRow
+        Player.Player_GUID = Guid.NewGuid
+        Player.LastName = LastName
+        Player.FirstName = FirstName
+        If Birthdate <> Nothing Then Player.Birthdate = Birthdate
+        Players.AddPlayersRow(Player)
+        DataAccess.UpdatePlayerDT(Players)
+        Return Player.Player_GUID
+    End Function
+
+    Protected Shared Function AddTourney(ByVal Name As String, Optional ByVal TourneyDate As Date = Nothing) As Guid
+        Dim Tourneys As New dsSkatAs.TourneysDataTable
+        Dim Tourney As dsSkatAs.TourneysRow = Tourneys.NewTourneysRow
+        Tourney.Tourney_GUID = Guid.NewGuid
+        Tourney.Name = Name
+        Tourney.Remark = ""
+        Tourney.Location = ""
+        If TourneyDate <> Nothing Then Tourney.TourneyDate = TourneyDate
+        Tourneys.AddTourneysRow(Tourney)
+        DataAccess.UpdateTourneyDT(Tourneys)
+        Return Tourney.Tourney_GUID
+    End Function
+
+    ''' <summary>
+    ''' The texts of a list row: the item's and its sub-items'.
+    ''' </summary>
+    Protected Shared Function SubItemTexts(ByVal Item As ListViewItem) As String()
+        Dim Result As New List(Of String)
+        For Each SubItem As ListViewItem.ListViewSubItem In Item.SubItems
+            Result.Add(SubItem.Text)
+        Next
+        Return Result.ToArray
+    End Function
+
     ''' <summary>
     ''' Runs Action while Answer handles each modal window (a message box or a dialog) that opens
     ''' meanwhile; Answer gets the window and closes it. Returns the windows' titles in order.

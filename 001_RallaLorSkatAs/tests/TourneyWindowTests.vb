@@ -134,9 +134,9 @@ Public Class TourneyWindowTests
         Assert.Equal(2, Window.lsvSeries.Items.Count)
         Dim Table1 As ListViewItem = Window.lsvSeries.Items(0)
         Assert.Equal(1, Table1.Tag)
-        Assert.Equal(New String() {"", "1", "Spieler 01, Hans", "1330", "Spieler 02, Hans", "1110", "Spieler 03, Hans", "650", "Spieler 04, Hans", "380"}, Texts(Table1))
+        Assert.Equal(New String() {"", "1", "Spieler 01, Hans", "1330", "Spieler 02, Hans", "1110", "Spieler 03, Hans", "650", "Spieler 04, Hans", "380"}, SubItemTexts(Table1))
         Assert.Equal(0, Table1.ImageIndex)
-        Assert.Equal(New String() {"", "2", "Spieler 05, Hans", "", "Spieler 06, Hans", "", "Spieler 07, Hans", ""}, Texts(Window.lsvSeries.Items(1)))
+        Assert.Equal(New String() {"", "2", "Spieler 05, Hans", "", "Spieler 06, Hans", "", "Spieler 07, Hans", ""}, SubItemTexts(Window.lsvSeries.Items(1)))
         Assert.Equal(1, Window.lsvSeries.Items(1).ImageIndex)
         Assert.Equal(1, Progress(Window).Value)
         Assert.Equal(2, Progress(Window).Maximum)
@@ -147,14 +147,6 @@ Public Class TourneyWindowTests
         Assert.False(Window.btnNewSeries.Enabled)
         Window.Close()
     End Sub
-
-    Private Shared Function Texts(ByVal Item As ListViewItem) As String()
-        Dim Result As New List(Of String)
-        For Each SubItem As ListViewItem.ListViewSubItem In Item.SubItems
-            Result.Add(SubItem.Text)
-        Next
-        Return Result.ToArray
-    End Function
 
     ''' <summary>
     ''' UpdateForm takes the first state that applies: complete, a result, seated, unseated but
@@ -386,7 +378,7 @@ Public Class TourneyWindowTests
             Saved.Add(Row.Points & " " & Row.GamesWon & " " & Row.GamesLost & " " & Row.TotalPoints)
         Next
         Assert.Equal(New String() {"1000 5 2 1330", "800 3 1 1110", "500 1 3 650", "200 0 2 380"}, Saved.ToArray)
-        Assert.Equal(New String() {"", "1", "Spieler 01, Hans", "1330", "Spieler 02, Hans", "1110", "Spieler 03, Hans", "650", "Spieler 04, Hans", "380"}, Texts(Window.lsvSeries.Items(0)))
+        Assert.Equal(New String() {"", "1", "Spieler 01, Hans", "1330", "Spieler 02, Hans", "1110", "Spieler 03, Hans", "650", "Spieler 04, Hans", "380"}, SubItemTexts(Window.lsvSeries.Items(0)))
         Assert.True(Window.btnNewSeries.Enabled)
         Window.Close()
     End Sub
@@ -416,7 +408,7 @@ Public Class TourneyWindowTests
                                                                       CType(Dialog, frmEditResult).txtPoints1.Text = "5"
                                                                       Press("Abbrechen")(Dialog)
                                                                   End Sub)
-        Assert.Equal("1270", Texts(Window.lsvSeries.Items(1))(3))
+        Assert.Equal("1270", SubItemTexts(Window.lsvSeries.Items(1))(3))
 
         Dim Shown As String = Nothing
         Window.lsvSeries.Items(1).Selected = False

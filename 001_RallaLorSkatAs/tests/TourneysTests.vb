@@ -23,7 +23,7 @@ Public Class TourneysTests
                 End Sub))
             Assert.Equal("Neues Turnier", String.Join("|", Titles))
             Dim Tourneys As frmTourneys = PlayersTests.Child(Of frmTourneys)(Main)
-            Assert.Equal("Osterturnier|Offen|Berlin|" & New Date(2008, 3, 23).ToShortDateString, SubItemTexts(Tourneys.lsvTourney.Items(0)))
+            Assert.Equal("Osterturnier|Offen|Berlin|" & New Date(2008, 3, 23).ToShortDateString, String.Join("|", SubItemTexts(Tourneys.lsvTourney.Items(0))))
             Assert.Equal("1 Turnier - 1 ausgewählt", Tourneys.stb.Panels(0).Text)
 
             WithDialogs(Sub() Tourneys.btnEdit.PerformClick(), _
@@ -39,7 +39,7 @@ Public Class TourneysTests
             Opened.Close()
 
             Dim Tourney_GUID As Guid = DirectCast(Tourneys.lsvTourney.Items(0).Tag, Guid)
-            PlayersTests.AddResult(Tourney_GUID, PlayersTests.AddPlayer("Albers"))
+            PlayersTests.AddResult(Tourney_GUID, AddPlayer("Albers"))
             Assert.Equal("Löschen von Daten bestätigen", String.Join("|", WithDialogs(Sub() Tourneys.btnDelete.PerformClick(), PlayersTests.Confirm("Yes"))))
             Assert.Equal(0, Tourneys.lsvTourney.Items.Count)
             Assert.Equal(0, DataAccess.GetTourneyDT("SELECT * FROM Tourneys").Count)
@@ -60,7 +60,7 @@ Public Class TourneysTests
     <Fact>
     Public Sub DemoKeepsAtMost2Tourneys()
         NewDatabase()
-        PlayersTests.AddTourney("Eins")
+        AddTourney("Eins")
         Dim Tourneys As New frmTourneys
         Try
             Tourneys.Show()
@@ -109,10 +109,10 @@ Public Class TourneysTests
     <Fact>
     Public Sub DeleteRemovesOnlySelectedTourneyWithItsResults()
         NewDatabase()
-        Dim Player As Guid = PlayersTests.AddPlayer("Albers")
-        Dim Kept As Guid = PlayersTests.AddTourney("Bleibt")
+        Dim Player As Guid = AddPlayer("Albers")
+        Dim Kept As Guid = AddTourney("Bleibt")
         PlayersTests.AddResult(Kept, Player)
-        PlayersTests.AddResult(PlayersTests.AddTourney("Weg"), Player)
+        PlayersTests.AddResult(AddTourney("Weg"), Player)
         Dim Tourneys As New frmTourneys
         Try
             Tourneys.Show()
@@ -139,9 +139,9 @@ Public Class TourneysTests
     <Fact>
     Public Sub ColumnClickSortsAndReverses()
         NewDatabase()
-        PlayersTests.AddTourney("Anfang", New Date(2008, 3, 1))
-        PlayersTests.AddTourney("Mitte", New Date(2007, 3, 1))
-        PlayersTests.AddTourney("Ende", New Date(2009, 3, 1))
+        AddTourney("Anfang", New Date(2008, 3, 1))
+        AddTourney("Mitte", New Date(2007, 3, 1))
+        AddTourney("Ende", New Date(2009, 3, 1))
         Dim Tourneys As New frmTourneys
         Try
             Tourneys.Show()
@@ -154,13 +154,5 @@ Public Class TourneysTests
             Tourneys.Close()
         End Try
     End Sub
-
-    Private Shared Function SubItemTexts(ByVal Item As ListViewItem) As String
-        Dim Texts As New List(Of String)
-        For Each SubItem As ListViewItem.ListViewSubItem In Item.SubItems
-            Texts.Add(SubItem.Text)
-        Next
-        Return String.Join("|", Texts.ToArray)
-    End Function
 
 End Class
