@@ -11,6 +11,8 @@ Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LicenseChecker.CheckLicense()
         SetTitle()
+        ' The random seating (frmTourney.AssignPlayersRandom) draws Rnd().
+        Randomize()
 
         If Settings.SaveWindowSize AndAlso Not Settings.MainWindowBounds.IsEmpty Then
             Me.StartPosition = FormStartPosition.Manual
@@ -86,12 +88,20 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuPlayers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlayers.Click, mnuPlayerNew.Click
-        PlayerManager(sender Is mnuPlayerNew)
+    Private Sub mnuPlayers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlayers.Click
+        PlayerManager(False)
     End Sub
 
-    Private Sub mnuTourneys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTourneys.Click, mnuTourneyNew.Click
-        TourneyManager(sender Is mnuTourneyNew)
+    Private Sub mnuPlayerNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlayerNew.Click
+        PlayerManager(True)
+    End Sub
+
+    Private Sub mnuTourneys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTourneys.Click
+        TourneyManager(False)
+    End Sub
+
+    Private Sub mnuTourneyNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTourneyNew.Click
+        TourneyManager(True)
     End Sub
 
     Private Sub mnuOverview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOverview.Click

@@ -156,13 +156,42 @@ Public Class StartTests
         Main.Close()
     End Sub
 
+    ''' <summary>
+    ''' While an MDI child with a menu of its own is open, the main window shows the merged menu,
+    ''' whose copies of the "new" items (under mono) open the editors.
+    ''' </summary>
+    <Fact>
+    Public Sub NewPlayerAndNewTourneyOpenTheirEditorsFromTheMergedMenu()
+        NewDatabase()
+        Settings.ShowStartUp = False
+        Dim Titles As List(Of String) = Nothing
+        Dim Main As frmMain = StartMainWindow(Press("OK"), Titles)
+        Main.mnuTourneys.PerformClick()
+        Application.DoEvents()
+
+        Titles = WithDialogs(Sub()
+                                 For Each Item As MenuItem In Main.MdiChildren(0).MergedMenu.MenuItems
+                                     For Each Child As MenuItem In Item.MenuItems
+                                         If Child.Text = Main.mnuPlayerNew.Text OrElse Child.Text = Main.mnuTourneyNew.Text Then Child.PerformClick()
+                                     Next
+                                 Next
+                             End Sub, Sub(Window As Form) Window.Close())
+
+        Assert.Equal({"Neuer Spieler", "Neues Turnier"}, Titles)
+        For Each Child As Form In Main.MdiChildren
+            Child.Close()
+        Next
+        Main.Close()
+    End Sub
+
     <Fact>
     Public Sub UnhandledErrorShowsItsMessageInFrmException()
         Dim App As New Global.RallaLor.SkatAs.My.MyApplication
         Dim Message As String = Nothing
+        Dim Args As New UnhandledExceptionEventArgs(True, New InvalidOperationException("Testfehler"))
         Dim Titles As List(Of String) = WithDialogs(Sub()
                                                         Dim Raise As MethodInfo = GetType(WindowsFormsApplicationBase).GetMethod("OnUnhandledException", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                                        Raise.Invoke(App, New Object() {New UnhandledExceptionEventArgs(False, New InvalidOperationException("Testfehler"))})
+                                                        Raise.Invoke(App, New Object() {Args})
                                                     End Sub, Sub(Window As Form)
                                                                  Message = CType(Window, frmException).TextBox1.Text
                                                                  CType(Window, frmException).Button1.PerformClick()
@@ -170,6 +199,8 @@ Public Class StartTests
 
         Assert.Equal(New String() {"Anwendungsfehler"}, Titles.ToArray)
         Assert.Equal("Testfehler", Message)
+        ' the program goes on with its main window
+        Assert.False(Args.ExitApplication)
     End Sub
 
 End Class

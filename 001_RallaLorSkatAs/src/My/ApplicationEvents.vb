@@ -2,7 +2,7 @@ Namespace My
 
     ''' <summary>
     ''' The settings are written when the program ends; an error that nothing else handles is
-    ''' shown in frmException.
+    ''' shown in frmException, and the program then goes on with its main window.
     ''' </summary>
     Partial Friend Class MyApplication
 
@@ -14,6 +14,7 @@ Namespace My
             Dim ExceptionForm As New frmException
             ExceptionForm.TextBox1.Text = e.Exception.Message
             ExceptionForm.ShowDialog()
+            e.ExitApplication = False
         End Sub
 
     End Class
