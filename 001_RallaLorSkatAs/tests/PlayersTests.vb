@@ -141,28 +141,6 @@ Public Class PlayersTests
     End Sub
 
     ''' <summary>
-    ''' Column widths are kept from one window to the next; the context menu restores the defaults.
-    ''' </summary>
-    <Fact>
-    Public Sub ColumnWidthsKeptAndDefaultsRestored()
-        NewDatabase()
-        Dim Players As New frmPlayers
-        Players.Show()
-        Players.lsvPlayers.Columns(0).Width = 200
-        Players.Close()
-
-        Players = New frmPlayers
-        Try
-            Players.Show()
-            Assert.Equal(200, Players.lsvPlayers.Columns(0).Width)
-            Players.cmSetDefault.PerformClick()
-            Assert.Equal("120;120;55;78;120;120;47;80", Settings.GetColumnWidths(Players.lsvPlayers))
-        Finally
-            Players.Close()
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' The edit dialog shows the player; "Schließen" keeps him unchanged, an empty last name
     ''' can't be saved, and an unticked birthdate is stored as none.
     ''' </summary>

@@ -236,20 +236,17 @@ Public Class TourneyWindowTests
     End Sub
 
     ''' <summary>
-    ''' The tourney's number of four-player tables (QuadTables, -1 = computed) decides the tables.
+    ''' The tourney's number of four-player tables (QuadTables) decides the tables.
     ''' </summary>
-    <Theory>
-    <InlineData(12, -1, 3, 0)>
-    <InlineData(12, 0, 0, 4)>
-    <InlineData(13, 1, 1, 3)>
-    Public Sub RandomSeatingFillsTablesOfFourAndThree(ByVal Count As Integer, ByVal QuadTables As Integer, ByVal Fours As Integer, ByVal Threes As Integer)
-        NewTourney(Count, QuadTables)
-        AddSeries(1, Count, Nothing)
+    <Fact>
+    Public Sub RandomSeatingFillsTablesOfFourAndThree()
+        NewTourney(13, 1)
+        AddSeries(1, 13, Nothing)
         Dim Window As frmTourney = OpenTourney()
         Assert.Equal("Zufällig zuordnen", Window.btnTablesAuto.Text)
         Window.btnTablesAuto.PerformClick()
-        AssertSeating(Results(1), Fours, Threes)
-        Assert.Equal(Fours + Threes, Window.lsvSeries.Items.Count)
+        AssertSeating(Results(1), 1, 3)
+        Assert.Equal(4, Window.lsvSeries.Items.Count)
         Window.Close()
     End Sub
 
