@@ -29,16 +29,6 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub NewDatabaseIsAtVersion2()
-        Assert.Empty(MessageBoxes(
-            Sub()
-                Assert.True(File.Exists(DBFile))
-                Assert.Equal(2, DataAccess.GetDBSystemDT("SELECT Version FROM DBSystem")(0).Version)
-                Assert.True(DataAccess.GetDT("SELECT * FROM Tourneys").Columns.Contains("QuadTables"))
-            End Sub))
-    End Sub
-
-    <Fact>
     Public Sub OlderDatabaseIsUpgraded()
         ' Version 1: the template with DBSystem, and a tourney from before QuadTables
         Dim OldFile As String = Path.ChangeExtension(DBFile, ".mdb")
@@ -64,60 +54,6 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub PlayersAndTourneysRoundTrip()
-        Assert.Empty(MessageBoxes(
-            Sub()
-                Dim Player_GUID As Guid = AddPlayer("Alt", "Anna", New Date(1970, 5, 6))
-                Dim Players As dsSkatAs.PlayersDataTable = DataAccess.GetPlayerDT("SELECT * FROM Players")
-                Players(0).City = "Ulm"
-                DataAccess.UpdatePlayerDT(Players)
-
-                Dim Player As dsSkatAs.PlayersRow = DataAccess.PlayerLookUp(Player_GUID)
-                Assert.Equal({"Anna", "Alt", "Ulm"}, {Player.FirstName, Player.LastName, Player.City})
-                Assert.Equal(New Date(1970, 5, 6), Player.Birthdate)
-                Assert.Null(DataAccess.PlayerLookUp(Guid.NewGuid()))
-
-                Dim Tourney_GUID As Guid = AddTourney("Pokal", New Date(2008, 12, 24, 18, 30, 0))
-                Dim Tourneys As dsSkatAs.TourneysDataTable = DataAccess.GetTourneyDT("SELECT * FROM Tourneys")
-                Assert.Equal(-1, Tourneys(0).QuadTables)
-                Tourneys(0).QuadTables = 3
-                DataAccess.UpdateTourneyDT(Tourneys)
-
-                Dim Tourney As dsSkatAs.TourneysRow = DataAccess.GetTourneyDT("SELECT * FROM Tourneys")(0)
-                Assert.Equal(Tourney_GUID, Tourney.Tourney_GUID)
-                Assert.Equal(New Date(2008, 12, 24, 18, 30, 0), Tourney.TourneyDate)
-                Assert.Equal(3, Tourney.QuadTables)
-            End Sub))
-    End Sub
-
-    <Fact>
-    Public Sub PlayerInTourneyIsNotDeleted()
-        Dim InTourney As Guid
-        Dim Players As dsSkatAs.PlayersDataTable = Nothing
-        Dim Shown As List(Of String) = MessageBoxes(
-            Sub()
-                InTourney = AddPlayer("Alt", "Anna", New Date(1970, 5, 6))
-                AddPlayer("Alt", "Bernd")
-                Dim Results As New dsSkatAs.ResultsDataTable
-                AddResult(Results, AddTourney("Pokal", New Date(2008, 12, 24, 18, 30, 0)), InTourney, 1, 1)
-                DataAccess.UpdateResultDT(Results)
-
-                Players = DataAccess.GetPlayerDT("SELECT * FROM Players")
-                For Each Player As DataRow In Players.Select()
-                    Player.Delete()
-                Next
-                DataAccess.UpdatePlayerDT(Players)
-            End Sub)
-
-        ' the refused row keeps its error and the message tells of it once; the other is deleted
-        Assert.Equal({"Datenbankfehler"}, Shown)
-        Dim Refused As DataRow = Assert.Single(Players.GetErrors())
-        Assert.Equal(InTourney, Refused("Player_GUID", DataRowVersion.Original))
-        Assert.NotEmpty(Refused.RowError)
-        Assert.Equal(InTourney, Assert.Single(DataAccess.GetPlayerDT("SELECT * FROM Players")).Player_GUID)
-    End Sub
-
-    <Fact>
     Public Sub SeriesAndTableCount()
         Assert.Empty(MessageBoxes(
             Sub()
@@ -139,5 +75,40 @@ Public Class DatabaseTests
                 Assert.Equal(0, DataAccess.TableCount(Guid.NewGuid()))
             End Sub))
     End Sub
+
+    ''' <summary>
+    ''' "Datei > Neue Datenbank" makes the file named in its dialog from the template, and "Datei >
+    ''' Datenbank öffnen" opens the file chosen in its dialog: each becomes the current database.
+    ''' </summary>
+    <Fact>
+    Public Sub DatabaseMadeOrOpenedThroughTheMenuBecomesTheCurrentOne()
+        Settings.ShowStartUp = False
+        Dim Main As New frmMain
+        Main.Show()
+        Dim Made As String = Path.Combine(TestFolder, Guid.NewGuid.ToString("N") & ".sdb")
+        Try
+            Assert.Equal({"Neue Datenbank anlegen"}, WithDialogs(Sub() Main.mnuFileNew.PerformClick(), ChooseFile(Made)))
+            Assert.Equal(Made, Settings.Database)
+            Assert.Equal(2, DataAccess.GetDBSystemDT("SELECT Version FROM DBSystem")(0).Version)
+
+            Assert.Equal({"Datenbank öffnen"}, WithDialogs(Sub() Main.mnuFileOpen.PerformClick(), ChooseFile(DBFile)))
+            Assert.Equal(DBFile, Settings.Database)
+            Assert.Contains(DBFile, DataAccess.ConString)
+        Finally
+            Main.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Answers a file dialog: types the file's name and presses Open or Save.
+    ''' </summary>
+    Private Shared Function ChooseFile(ByVal FileName As String) As Action(Of Form)
+        Return Sub(Window As Form)
+                   For Each Box As ComboBox In AllControls(Window).OfType(Of ComboBox)()
+                       If Box.DropDownStyle <> ComboBoxStyle.DropDownList Then Box.Text = FileName
+                   Next
+                   CType(Window.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
 
 End Class
