@@ -32,6 +32,10 @@ namespace RallaLor.Framework.Tests
                 Assert.False(number.isChanged);
                 number.Text = "42a";
                 Assert.Equal("42", number.Text);
+                // typed 7, 4, x, 2: the refused x leaves the caret where it was
+                number.Value = null;
+                foreach (string key in new[] { "7", "4", "x", "2" }) number.SelectedText = key;
+                Assert.Equal("742", number.Text);
                 number.Text = "-";
                 Assert.Null(number.Value);
                 number.Text = "-17";

@@ -104,7 +104,7 @@ namespace RallaLor.Framework.Tests
                 Create("Berta");
 
                 Assert.Equal("Anna", ((Member)db.FindByCriteria(Criteria("Anna"))[0]).Name);
-                Assert.Equal(2, db.FindByCriteria(Criteria("Be%")).Count);
+                Assert.Equal(2, db.FindByCriteria(Criteria("Be*")).Count);
                 Member found = (Member)db.FindByPrimaryKey(new Member { OID = anna.OID });
                 Assert.Equal("Anna", found.Name);
                 ResultSet range = db.FindInRange(Number(2), Number(3), new Member(), true);
@@ -195,7 +195,7 @@ namespace RallaLor.Framework.Tests
                 Assert.ThrowsAny<DbException>(() => db.ExecuteSQL(new List<string> { Insert("2", "Bernd"), Insert("1", "Doppelt") }));
             });
 
-            Assert.Single(shown);
+            Assert.Contains(Insert("1", "Doppelt"), Assert.Single(shown));
             ResultSet all = db.FindBySQL(new Member(), "SELECT * FROM Members");
             Assert.Equal("Anna", ((Member)Assert.Single(all)).Name);
         }

@@ -61,11 +61,13 @@ namespace RallaLor.Framework.Tests
                 Assert.Equal(anna.Born, form.dtpBorn.Value);
 
                 form.txtName.Text = "Anna B.";
-                Person stored = new Person { Age = 99 };
+                form.chkActive.Checked = false;
+                Person stored = new Person { Age = 99, Active = true };
                 stored.OID = anna.OID;
                 form.Read(stored);
                 Assert.Equal("Anna B.", stored.Name);
                 Assert.Equal(99, stored.Age);
+                Assert.False(stored.Active);
 
                 Person created = new Person();
                 form.Read(created);
@@ -178,14 +180,25 @@ namespace RallaLor.Framework.Tests
             }
         }
 
+        /// <summary>
+        /// A DAO as the example writes it: its caller sets the HasBeenSet flag, not its setter.
+        /// </summary>
+        private class Guest : EntityDao
+        {
+            public override string DBTable() { return "Persons"; }
+            [Persistent] public string Name { get; set; }
+            public bool NameHasBeenSet { get; set; }
+            public override string ToString() { return Name; }
+        }
+
         private class StoredPersonLister : BaseLister
         {
             public PersonEditor Editor;
 
             protected override void InitializeForm() { AddColumn("Name", "Name"); }
-            public override ResultSet GetData() { return Database.Instance.FindByCriteria(new Person()); }
+            public override ResultSet GetData() { return Database.Instance.FindByCriteria(new Guest()); }
             public override BaseEditor GetEditor(BaseDao dao) { return Editor = new PersonEditor(); }
-            public override EntityDao GetNewDao() { return new Person(); }
+            public override EntityDao GetNewDao() { return new Guest(); }
             public override void DeleteData(EntityDao delete) { Database.Instance.DeleteDao(delete); }
 
             public calderixGrid Grid { get { return grdLister; } }

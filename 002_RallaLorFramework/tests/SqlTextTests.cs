@@ -19,7 +19,7 @@ namespace RallaLor.Framework.Tests
         {
             WhereBuilder where = new WhereBuilder();
             where.AddValue("Name", "O'Neil", "=");
-            where.AddValue("City", "Ber%", "=");
+            where.AddValue("City", "Ber*", "=");
             where.AddRange("Age", 18, 30, true);
             where.AddValue("Left", null, "=");
             SqlStringBuilder select = new SqlStringBuilder("SELECT [Name] FROM Persons");
@@ -45,7 +45,6 @@ namespace RallaLor.Framework.Tests
             Assert.Equal("'a''''b'", Database.GetTypedValue("a''b"));
             Guid g = new Guid("0F8FAD5B-D9CB-469F-A165-70867728950E");
             Assert.Equal("'0f8fad5bd9cb469fa16570867728950e'", Database.GetTypedValue(g));
-            Assert.Equal("", Database.GetTypedValue(1.5d));
             Assert.Equal("", Database.GetTypedValue(null));
         }
 

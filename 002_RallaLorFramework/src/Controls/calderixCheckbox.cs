@@ -24,7 +24,8 @@ namespace RallaLor.Framework.Controls
         /// <summary>
         /// The getter always returns a bool. Null sets false, a Boolean is taken as is, and
         /// anything else goes through Boolean.Parse, which accepts only "true"/"false" in any case
-        /// and throws FormatException for input like "1".
+        /// and throws FormatException for input like "1". It goes through InitialValue, so isChanged
+        /// is false right afterwards.
         /// </summary>
         public object Value
         {
@@ -36,15 +37,15 @@ namespace RallaLor.Framework.Controls
             {
                 if (value == null)
                 {
-                    this.Checked = false;
+                    this.InitialValue = false;
                     return;
                 }
                 if (value is Boolean)
                 {
-                    this.Checked = (Boolean)value;
+                    this.InitialValue = (Boolean)value;
                     return;
                 }
-                this.Checked = Boolean.Parse(value.ToString());
+                this.InitialValue = Boolean.Parse(value.ToString());
             }
         }
 

@@ -387,20 +387,21 @@ namespace RallaLor.Framework.Controls
 
         /// <summary>
         /// Invalid input is undone by restoring the previous text and caret; that assignment
-        /// re-enters this method, which then records the restored state.
+        /// re-enters this method, so the caret to restore is kept beforehand.
         /// </summary>
         protected override void OnTextChanged(EventArgs e)
         {
             base.OnTextChanged(e);
             // Any edit clears an error colour until the next validation.
             SetBackColor(false);
+            int oldSelectionStart = this.mOldSelectionStart;
             switch (this.mDataType)
             {
                 case DataTypes.Int:
                     if (!IsInt(this.Text))
                     {
                         this.Text = this.mOldInput;
-                        this.SelectionStart = this.mOldSelectionStart;
+                        this.SelectionStart = oldSelectionStart;
                         ShowToolTip();
                     }
                     break;
@@ -409,7 +410,7 @@ namespace RallaLor.Framework.Controls
                     if (!IsDecimal(this.Text))
                     {
                         this.Text = this.mOldInput;
-                        this.SelectionStart = this.mOldSelectionStart;
+                        this.SelectionStart = oldSelectionStart;
                         ShowToolTip();
                     }
                     break;

@@ -228,8 +228,7 @@ namespace RallaLor.Framework.Db
             }
             catch (OleDbException exc)
             {
-                // Concatenating the list prints its type name rather than the statements.
-                MessageBox.Show(exc.Message + "\n" + SqlStrings);
+                MessageBox.Show(exc.Message + "\n" + String.Join("\n", SqlStrings));
                 try
                 {
                     transaction.Rollback();

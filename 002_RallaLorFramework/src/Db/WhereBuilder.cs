@@ -126,10 +126,9 @@ namespace RallaLor.Framework.Db
             }
             else if (value is string && ContainsWildcards((string)value))
             {
-                // A string containing % or * always uses LIKE. The value goes to GetTypedValue
-                // unchanged, so * is not translated here.
+                // A string containing % or * always uses LIKE; * becomes the OLE DB wildcard %.
                 mWhere.Append(" LIKE ");
-                mWhere.Append(Database.GetTypedValue(value));
+                mWhere.Append(Database.GetTypedValue(((string)value).Replace('*', '%')));
             }
             else
             {

@@ -133,6 +133,9 @@ namespace RallaLor.Framework.Gui {
                         try {
                             pInfo = type.GetProperty(((IDaoAttribute)ctl).DaoAttribute);
                             pInfo.SetValue(dao, attrValue, null);
+                            // The field counts as set, so that an update writes it.
+                            PropertyInfo hasBeenSet = type.GetProperty(((IDaoAttribute)ctl).DaoAttribute + "HasBeenSet");
+                            if (hasBeenSet != null) hasBeenSet.SetValue(dao, true, null);
                         }
                         catch (DevelopmentException) {
                             //setzen exception die vom Settern geworfen wird, 
