@@ -158,6 +158,14 @@ Public Class frmPrintPlayerLists
     ' Starting from From-1 makes the first page print table From.
     m_intCurrentPage += 1
 
+    ' On the printer mono's libgdiplus draws text in points and ignores the page unit, while lines
+    ' follow it: in points scaled to 1/100 inch both land where the preview has them. The page's
+    ' Graphics serves every page, so the scale is set, not multiplied.
+    If Not m_pd.PrintController.IsPreview Then
+      e.Graphics.PageUnit = GraphicsUnit.Point
+      e.Graphics.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
+    End If
+
     Dim Brush As New System.Drawing.SolidBrush(System.Drawing.Color.Black)
 
     '**************************************************************

@@ -1,10 +1,9 @@
 Imports System.Text.RegularExpressions
-Imports iTextSharp.text.pdf
 
 ''' <summary>
-''' Printing: the player list (job 6) and the results (job 14) as PDF from the templates through
-''' Print, and the score sheets of frmPrintPlayerLists (job 13) on the CUPS PDF printer, whose
-''' PDFs land in ~/PDF.
+''' Printing on the CUPS PDF printer, whose PDFs land in ~/PDF and are read back with pdftotext:
+''' the player list from frmPlayers (job 6), the results from frmTourney (job 14) and from the
+''' overview, and the score sheets of frmPrintPlayerLists (job 13).
 ''' </summary>
 Public Class PrintTests
     Inherits SkatAsTest
@@ -45,7 +44,7 @@ Public Class PrintTests
     End Sub
 
     <Fact>
-    Public Sub PlayerListHoldsEveryPlayer()
+    Public Sub PlayerListFromThePlayersWindowHoldsEveryPlayer()
         ' more than one page
         Dim Players As New dsSkatAs.PlayersDataTable
         For i As Integer = 1 To 60
@@ -53,8 +52,20 @@ Public Class PrintTests
         Next
         DataAccess.UpdatePlayerDT(Players)
 
-        Dim Lines As List(Of String) = PrintToFile(Sub(P As Print) P.PrintPlayerList())
-        Assert.Equal("Spielerliste", Lines(0))
+        Dim Window As New frmPlayers
+        Dim Titles As List(Of String) = Nothing
+        Dim Printed As List(Of String)
+        Window.Show()
+        Try
+            Printed = Printer(Sub() Titles = WithDialogs(Sub() Window.btnPrintPlayerlist.PerformClick(), Press("OK")))
+        Finally
+            Window.Close()
+        End Try
+        Assert.Empty(Titles)
+        Assert.Equal(2, Printed.Count)
+        ' the header row on each page
+        Assert.StartsWith("Spielerliste" & vbLf & "Nr. Name Vorname Status Strasse PLZ Ort" & vbLf, Printed(0))
+        Assert.StartsWith("Nr. Name Vorname Status Strasse PLZ Ort" & vbLf, Printed(1))
         ' sorted by last name, then first name; the row's number first
         Dim Expected As New List(Of String)
         For i As Integer = 1 To 60
@@ -63,42 +74,56 @@ Public Class PrintTests
         For Each Name As String In New String() {"Anton", "Berta", "Cäsar", "Dora", "Ernst", "Frieda", "Gustav"}
             Expected.Add(Expected.Count + 1 & " Spieler " & Name & " A")
         Next
-        Assert.Equal(Expected, Lines.FindAll(Function(Line) Regex.IsMatch(Line, "^\d+ ")))
-    End Sub
-
-    <Fact>
-    Public Sub ResultsOfTourneySeriesAndTableAreInOrderOfPoints()
-        Dim Tourney As List(Of String) = PrintToFile(Sub(P As Print) P.PrintResult(Tourney_GUID))
-        Assert.Equal("Turnierergebnis Herbstpokal", Tourney(0))
-        Assert.Equal(New Date(2008, 10, 4).ToShortDateString & " Gasthof Krone", Tourney(1))
-        Assert.Equal("Vereinsmeisterschaft", Tourney(2))
-        Assert.Equal("Platz Name Vorname Gew. Verl. Punkte Ergebnis", Tourney(3))
-        Assert.Equal({"1 Spieler Ernst 10 2 1500 1900", "2 Spieler Anton 10 2 1200 1600", "3 Spieler Gustav 10 2 1100 1500",
-                      "4 Spieler Berta 10 2 1000 1400", "5 Spieler Dora 10 2 800 1200", "6 Spieler Frieda 10 2 200 600",
-                      "7 Spieler Cäsar 10 2 -50 350"}, Tourney.GetRange(4, 7))
-
-        Dim Series As List(Of String) = PrintToFile(Sub(P As Print) P.PrintResult(Tourney_GUID, "1"))
-        Assert.Equal({"Ergebnis Serie 1", "Herbstpokal"}, Series.GetRange(0, 2))
-        Assert.Equal({"1 Spieler Ernst 2 5 1 1300 1500", "2 Spieler Berta 1 5 1 1000 1200", "3 Spieler Dora 1 5 1 700 900",
-                      "4 Spieler Gustav 2 5 1 600 800", "5 Spieler Anton 1 5 1 400 600", "6 Spieler Cäsar 1 5 1 100 300",
-                      "7 Spieler Frieda 2 5 1 -100 100"}, Series.GetRange(5, 7))
-
-        Dim Table As List(Of String) = PrintToFile(Sub(P As Print) P.PrintResult(Tourney_GUID, "2", "1"))
-        Assert.Equal({"Ergebnis Serie 2, Tisch 1", "Herbstpokal"}, Table.GetRange(0, 2))
-        Assert.Equal({"1 Spieler Anton 1 5 1 800 1000", "2 Spieler Gustav 7 5 1 500 700", "3 Spieler Ernst 5 5 1 200 400",
-                      "4 Spieler Cäsar 3 5 1 -150 50"}, Table.GetRange(5, 4))
-        Assert.Equal(9, Table.Count)
+        Assert.Equal(Expected, Array.FindAll(String.Join(vbLf, Printed).Split(vbLf), Function(Line) Regex.IsMatch(Line, "^\d+ ")))
     End Sub
 
     ''' <summary>
-    ''' The overview prints the node chosen in its tree, with ShowPDF off on the printer.
+    ''' frmTourney's print button asks in frmPrintResults for the tourney, the chosen series or its
+    ''' selected tables, each printed in order of points.
+    ''' </summary>
+    <Fact>
+    Public Sub ResultsFromTheTourneyWindowAreInOrderOfPoints()
+        Dim Window As New frmTourney
+        Dim Titles As New List(Of String)
+        Dim Printed As New List(Of String)
+        Window.Show(DataAccess.GetTourneyDT("SELECT * FROM Tourneys")(0))
+        Try
+            For Each Choice As String In New String() {"Tourney", "Series", "Table"}
+                ' series 2, whose first table is selected on showing it
+                If Choice = "Table" Then Window.cmbSeries.SelectedIndex = 1
+                Printed.AddRange(Printer(Sub() Titles.AddRange(WithDialogs(Sub() Window.btnPrintResults.PerformClick(),
+                                                                           Sub(Dialog As Form)
+                                                                               CType(Dialog.Controls(Choice), RadioButton).Checked = True
+                                                                               Press("OK")(Dialog)
+                                                                           End Sub))))
+            Next
+        Finally
+            Window.Close()
+        End Try
+        Assert.Equal({"Ergebnisse drucken", "Ergebnisse drucken", "Ergebnisse drucken"}, Titles)
+        Dim Held As String = New Date(2008, 10, 4).ToShortDateString & " Gasthof Krone"
+        Assert.Equal({"Turnierergebnis Herbstpokal", Held, "Vereinsmeisterschaft", "Platz Name Vorname Gew. Verl. Punkte Ergebnis",
+                      "1 Spieler Ernst 10 2 1500 1900", "2 Spieler Anton 10 2 1200 1600", "3 Spieler Gustav 10 2 1100 1500",
+                      "4 Spieler Berta 10 2 1000 1400", "5 Spieler Dora 10 2 800 1200", "6 Spieler Frieda 10 2 200 600",
+                      "7 Spieler Cäsar 10 2 -50 350"}, Printed(0).Split(vbLf))
+        Assert.Equal({"Ergebnis Serie 1", "Herbstpokal", Held, "Vereinsmeisterschaft", "Platz Name Vorname Tisch Gew. Verl. Punkte Ergebnis",
+                      "1 Spieler Ernst 2 5 1 1300 1500", "2 Spieler Berta 1 5 1 1000 1200", "3 Spieler Dora 1 5 1 700 900",
+                      "4 Spieler Gustav 2 5 1 600 800", "5 Spieler Anton 1 5 1 400 600", "6 Spieler Cäsar 1 5 1 100 300",
+                      "7 Spieler Frieda 2 5 1 -100 100"}, Printed(1).Split(vbLf))
+        Assert.Equal({"Ergebnis Serie 2, Tisch 1", "Herbstpokal", Held, "Vereinsmeisterschaft", "Platz Name Vorname Pos. Gew. Verl. Punkte Ergebnis",
+                      "1 Spieler Anton 1 5 1 800 1000", "2 Spieler Gustav 7 5 1 500 700", "3 Spieler Ernst 5 5 1 200 400",
+                      "4 Spieler Cäsar 3 5 1 -150 50"}, Printed(2).Split(vbLf))
+        Assert.Equal(3, Printed.Count)
+    End Sub
+
+    ''' <summary>
+    ''' The overview prints the node chosen in its tree.
     ''' </summary>
     <Fact>
     Public Sub OverviewPrintsTheChosenNode()
         Dim Overview As New frmOverview
         Dim Titles As List(Of String) = Nothing
-        Dim Printed As List(Of PdfReader)
-        Settings.ShowPDF = False
+        Dim Printed As List(Of String)
         Overview.Show()
         Try
             Overview.lsvTourney.Items(0).Selected = True
@@ -108,10 +133,9 @@ Public Class PrintTests
             Printed = Printer(Sub() Titles = WithDialogs(Sub() Overview.btnPrint.PerformClick(), Press("OK")))
         Finally
             Overview.Close()
-            Settings.ShowPDF = True
         End Try
         Assert.Empty(Titles)
-        Assert.Equal("Ergebnis Serie 1, Tisch 2", FirstText(Assert.Single(Printed)))
+        Assert.StartsWith("Ergebnis Serie 1, Tisch 2" & vbLf, Assert.Single(Printed))
     End Sub
 
     <Fact>
@@ -122,27 +146,31 @@ Public Class PrintTests
         ' The preview is closed once it has drawn its pages, as a user would close it.
         Dim Previewed As Boolean = False
         AddHandler CType(GetType(frmPrintPlayerLists).GetField("m_pd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), Drawing.Printing.PrintDocument).EndPrint, Sub() Previewed = True
-        Dim Printed As List(Of PdfReader) = Printer(Sub() Titles = WithDialogs(Sub() Form.ShowDialog(Tourney_GUID, 1, "Herbstpokal", "Serie 1"),
-                                                                                 Sub(Window As Form)
-                                                                                     If Window IsNot Form Then
-                                                                                         Dim Deadline As Date = Now.AddSeconds(10)
-                                                                                         Do Until Previewed OrElse Now > Deadline
-                                                                                             Application.DoEvents()
-                                                                                         Loop
-                                                                                         Seen.Add(Window.GetType.Name & " " & Previewed)
-                                                                                         Window.Close()
-                                                                                         Return
-                                                                                     End If
-                                                                                     Seen.Add(Form.cboPrinters.Text)
-                                                                                     Seen.Add(Form.radAll.Checked.ToString)
-                                                                                     Form.btnPreview.PerformClick()
-                                                                                     Form.btnPrint.PerformClick()
-                                                                                 End Sub))
+        Dim Printed As List(Of String) = Printer(Sub() Titles = WithDialogs(Sub() Form.ShowDialog(Tourney_GUID, 1, "Herbstpokal", "Serie 1"),
+                                                                              Sub(Window As Form)
+                                                                                  If Window IsNot Form Then
+                                                                                      Dim Deadline As Date = Now.AddSeconds(10)
+                                                                                      Do Until Previewed OrElse Now > Deadline
+                                                                                          Application.DoEvents()
+                                                                                      Loop
+                                                                                      Seen.Add(Window.GetType.Name & " " & Previewed)
+                                                                                      Window.Close()
+                                                                                      Return
+                                                                                  End If
+                                                                                  Seen.Add(Form.cboPrinters.Text)
+                                                                                  Seen.Add(Form.radAll.Checked.ToString)
+                                                                                  Form.btnPreview.PerformClick()
+                                                                                  Form.btnPrint.PerformClick()
+                                                                              End Sub))
         ' the preview opens over the dialog
         Assert.Equal({"Spiellisten drucken", ""}, Titles)
         Assert.Equal({"PDF", "True", "PrintPreviewDialog True"}, Seen)
-        ' one sheet per table
-        Assert.Equal(2, Assert.Single(Printed).NumberOfPages)
+        ' one sheet per table, with its number and the players seated there
+        Assert.Equal(2, Printed.Count)
+        Assert.Contains("Serie: 1 Tisch Nr: 1", Printed(0))
+        Assert.Contains("Spieler, Anton Spieler, Berta Spieler, Cäsar Spieler, Dora", Printed(0))
+        Assert.Contains("Serie: 1 Tisch Nr: 2", Printed(1))
+        Assert.Contains("Spieler, Ernst Spieler, Frieda Spieler, Gustav", Printed(1))
     End Sub
 
     ''' <summary>
@@ -154,21 +182,22 @@ Public Class PrintTests
         Dim Form As New frmPrintPlayerLists
         Dim Seen As New List(Of String)
         Dim Titles As List(Of String) = Nothing
-        Dim Printed As List(Of PdfReader) = Printer(Sub() Titles = WithDialogs(Sub() Form.ShowDialog(Tourney_GUID, 1, "Herbstpokal", "Serie 1"),
-                                                                                 Sub(Window As Form)
-                                                                                     If Window IsNot Form Then Window.Close() : Return
-                                                                                     Form.radTables.Checked = True
-                                                                                     For Each Range As String In New String() {"0-1", "1-3", "2-1", "a-2", "2-2"}
-                                                                                         Form.txtFrom.Text = Range.Split("-"c)(0)
-                                                                                         Form.txtTo.Text = Range.Split("-"c)(1)
-                                                                                         Form.btnPrint.PerformClick()
-                                                                                         Seen.Add(Range & " " & Form.Visible & " " & Form.ep.GetError(Form.txtTo))
-                                                                                     Next
-                                                                                 End Sub))
+        Dim Printed As List(Of String) = Printer(Sub() Titles = WithDialogs(Sub() Form.ShowDialog(Tourney_GUID, 1, "Herbstpokal", "Serie 1"),
+                                                                              Sub(Window As Form)
+                                                                                  If Window IsNot Form Then Window.Close() : Return
+                                                                                  Form.radTables.Checked = True
+                                                                                  For Each Range As String In New String() {"0-1", "1-3", "2-1", "a-2", "2-2"}
+                                                                                      Form.txtFrom.Text = Range.Split("-"c)(0)
+                                                                                      Form.txtTo.Text = Range.Split("-"c)(1)
+                                                                                      Form.btnPrint.PerformClick()
+                                                                                      Seen.Add(Range & " " & Form.Visible & " " & Form.ep.GetError(Form.txtTo))
+                                                                                  Next
+                                                                              End Sub))
         Assert.Equal({"Spiellisten drucken"}, Titles)
         Assert.Equal({"0-1 True Geben Sie gültige Werte ein!", "1-3 True Geben Sie gültige Werte ein!", "2-1 True Geben Sie gültige Werte ein!",
                       "a-2 True Geben Sie gültige Werte ein!", "2-2 False "}, Seen)
-        Assert.Equal(1, Assert.Single(Printed).NumberOfPages)
+        Assert.Contains("Serie: 1 Tisch Nr: 2", Assert.Single(Printed))
+        Assert.Contains("Spieler, Ernst Spieler, Frieda Spieler, Gustav", Printed(0))
 
         Form = New frmPrintPlayerLists
         Seen.Clear()
@@ -183,75 +212,49 @@ Public Class PrintTests
                                                         End Sub))
         Assert.Equal({"Spiellisten drucken"}, Titles)
         Assert.Equal({"drei True Geben Sie gültige Werte ein!", "3 False "}, Seen)
-        Assert.Equal(3, Assert.Single(Printed).NumberOfPages)
+        Assert.Equal(3, Printed.Count)
+        Assert.All(Printed, Sub(Page) Assert.Contains("Serie: Tisch Nr:" & vbLf, Page))
     End Sub
 
 #Region " Hilfsmittel "
 
     ''' <summary>
-    ''' Runs Action on a new Print that writes to a file without showing it, and returns the text
-    ''' lines of the PDF (the words of a table row joined by blanks). Print reports an error in a
-    ''' message box, so none may open.
+    ''' Runs Action with "PDF anzeigen" off, so that Print sends its PDF to the printer, and returns
+    ''' the pages that the CUPS PDF printer wrote meanwhile, once its queue is empty: the text of
+    ''' each (pdftotext -layout), its lines trimmed, blank lines dropped and blanks collapsed.
     ''' </summary>
-    Private Function PrintToFile(ByVal Action As Action(Of Print)) As List(Of String)
-        Dim File As String = Path.Combine(TestFolder, Guid.NewGuid.ToString("N") & ".pdf")
-        Dim P As New Print
-        P.Filename = File
-        P.ShowPDF = False
-        Assert.Empty(WithDialogs(Sub() Action(P), Press("OK")))
-
-        ' iText writes each text as (string)Tj: a paragraph's line after a move down (Td), a table
-        ' cell at its own place (Tm), the cells of one row at the same height.
-        Dim Lines As New List(Of String)
-        Dim Reader As New PdfReader(File)
-        For Page As Integer = 1 To Reader.NumberOfPages
-            Dim Content As String = Text.Encoding.GetEncoding("iso-8859-1").GetString(Reader.GetPageContent(Page))
-            Dim NewLine As Boolean = True
-            Dim RowY As String = Nothing
-            For Each m As Match In Regex.Matches(Content, "[-\d.]+ ([-\d.]+) (T[dm])|\(((?:\\.|[^\\)])*)\)Tj")
-                If m.Groups(3).Success Then
-                    Dim Word As String = Regex.Replace(m.Groups(3).Value, "\\(.)", "$1")
-                    If NewLine Then Lines.Add(Word) Else Lines(Lines.Count - 1) &= " " & Word
-                    NewLine = False
-                ElseIf m.Groups(2).Value = "Tm" Then
-                    If m.Groups(1).Value <> RowY Then NewLine = True
-                    RowY = m.Groups(1).Value
-                ElseIf m.Groups(1).Value <> "0" Then
-                    NewLine = True
-                End If
-            Next
-        Next
-        Reader.Close()
-        Return Lines
-    End Function
-
-    ''' <summary>
-    ''' Runs Action and returns the PDFs that the CUPS PDF printer wrote meanwhile, once its queue
-    ''' is empty.
-    ''' </summary>
-    Private Shared Function Printer(ByVal Action As Action) As List(Of PdfReader)
+    Private Shared Function Printer(ByVal Action As Action) As List(Of String)
         Dim Folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Directory.CreateDirectory(Folder)
         Dim Before As New List(Of String)(Directory.GetFiles(Folder))
-        Action()
+        Settings.ShowPDF = False
+        Try
+            Action()
+        Finally
+            Settings.ShowPDF = True
+        End Try
         Dim Deadline As Date = Now.AddSeconds(60)
         Do
             Threading.Thread.Sleep(500)
-            Dim Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim Queue As String = Lpstat.StandardOutput.ReadToEnd()
-            Lpstat.WaitForExit()
             ' The job may reach the queue a little after Action returns.
-            If Queue.Trim = "" AndAlso Directory.GetFiles(Folder).Length > Before.Count Then Exit Do
+            If Run("lpstat", "-o").Trim = "" AndAlso Directory.GetFiles(Folder).Length > Before.Count Then Exit Do
         Loop While Now < Deadline
-        Dim Printed As New List(Of PdfReader)
+        Dim Pages As New List(Of String)
         For Each File As String In Directory.GetFiles(Folder)
-            If Not Before.Contains(File) Then Printed.Add(New PdfReader(File))
+            If Before.Contains(File) Then Continue For
+            ' pdftotext ends each page with a form feed
+            For Each Page As String In Run("pdftotext", "-layout """ & File & """ -").Split(ControlChars.FormFeed)
+                If Page.Trim <> "" Then Pages.Add(Regex.Replace(Regex.Replace(Page, " +", " "), "\s*\n\s*", vbLf).Trim)
+            Next
         Next
-        Return Printed
+        Return Pages
     End Function
 
-    Private Shared Function FirstText(ByVal Printed As PdfReader) As String
-        Return Regex.Match(Text.Encoding.GetEncoding("iso-8859-1").GetString(Printed.GetPageContent(1)), "\(((?:\\.|[^\\)])*)\)").Groups(1).Value
+    Private Shared Function Run(ByVal Command As String, ByVal Arguments As String) As String
+        Dim Started As Process = Process.Start(New ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+        Dim Output As String = Started.StandardOutput.ReadToEnd()
+        Started.WaitForExit()
+        Return Output
     End Function
 
 #End Region
