@@ -160,8 +160,8 @@ Public Class frmPrintPlayerLists
 
     ' On the printer mono's libgdiplus draws text in points and ignores the page unit, while lines
     ' follow it: in points scaled to 1/100 inch both land where the preview has them. The page's
-    ' Graphics serves every page, so the scale is set, not multiplied.
-    If Not m_pd.PrintController.IsPreview Then
+    ' Graphics serves every page, so the scale is set, not multiplied. Windows' GDI+ needs none of it.
+    If Not m_pd.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
       e.Graphics.PageUnit = GraphicsUnit.Point
       e.Graphics.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
     End If
