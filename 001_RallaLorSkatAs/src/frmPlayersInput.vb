@@ -142,7 +142,7 @@ Partial Public Class frmPlayersInput
                 row.Status = CStr(drv.Item(2))
             End If
 
-            If IsDBNull(drv.Item(3)) Then
+            If IsDBNull(drv.Item(3)) OrElse drv.Item(3) = "" Then
                 row.SetBirthdateNull()
             Else
                 row.Birthdate = CDate(drv.Item(3))

@@ -206,14 +206,14 @@ Public Class PlayersTests
 #Region " Spieler erfassen "
 
     ''' <summary>
-    ''' A typed row and rows pasted from a spreadsheet are all saved with OK, and the players
-    ''' window lists them.
+    ''' A typed row and rows pasted from a spreadsheet (empty cells count as empty) are all saved
+    ''' with OK, and the players window lists them.
     ''' </summary>
     <Fact>
     Public Sub PlayersInputJob()
         NewDatabase()
         Dim Birthdate As String = New Date(1960, 2, 1).ToShortDateString
-        Clipboard.SetText("Meier" & vbTab & "Karl" & vbTab & "Herr" & vbTab & Birthdate & vbCrLf & "Lange" & vbTab & "Eva" & vbCrLf)
+        Clipboard.SetText("Meier" & vbTab & "Karl" & vbTab & "Herr" & vbTab & Birthdate & vbCrLf & "Lange" & vbTab & "Eva" & vbTab & vbTab & vbTab & "eva@lange.de" & vbCrLf)
         Dim Players As New frmPlayers
         Try
             Players.Show()
@@ -232,6 +232,7 @@ Public Class PlayersTests
             Assert.Equal("Karl", Meier.FirstName)
             Assert.Equal(New Date(1960, 2, 1), Meier.Birthdate)
             Assert.Equal("Herr", DataAccess.GetPlayerDT("SELECT * FROM Players WHERE LastName='Neumann'")(0).Status)
+            Assert.True(DataAccess.GetPlayerDT("SELECT * FROM Players WHERE LastName='Lange'")(0).IsBirthdateNull)
         Finally
             Players.Close()
         End Try
