@@ -222,10 +222,28 @@ Public Class frmTables
 
 
     ''' <summary>
+    ''' Runs Drop once the drag is over, at the next Application.Idle: mono's ListView still reads
+    ''' the dragged item after DoDragDrop returns, so the list the drag started from must not change
+    ''' before (DoDragDrop runs even a BeginInvoke before it returns).
+    ''' </summary>
+    Private Sub AfterDrag(ByVal Drop As MethodInvoker)
+        Dim Idle As EventHandler = Nothing
+        Idle = Sub(sender As Object, e As EventArgs)
+                   RemoveHandler Application.Idle, Idle
+                   Drop()
+               End Sub
+        AddHandler Application.Idle, Idle
+    End Sub
+
+    Private Sub lsvTables_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lsvTables.DragDrop
+        AfterDrag(Sub() DoTablesDragDrop(sender, e))
+    End Sub
+
+    ''' <summary>
     ''' Dropping a seated player onto its own table frees the seat and appends the player again, so
     ''' it ends up in the last seat.
     ''' </summary>
-    Private Sub lsvTables_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lsvTables.DragDrop
+    Private Sub DoTablesDragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
 
         Dim X As Integer = e.X - Location.X - lsvTables.Location.X - (Size.Width - ClientSize.Width) + 3
         Dim Y As Integer = e.Y - Location.Y - lsvTables.Location.Y - (Size.Height - ClientSize.Height) + 3
@@ -251,9 +269,9 @@ Public Class frmTables
 
                 'Position neu zuordnen
                 Dim Position As Integer = 1
-                ' Closes the gap: the remaining seats get positions from 1 in the order the rows
-                ' appear in ResultsDT, and position 1 becomes the Writer.
-                For Each ResultRow In ResultsDT.Rows
+                ' Closes the gap: the remaining seats get positions from 1 in seat order, and
+                ' position 1 becomes the Writer.
+                For Each ResultRow In ResultsDT.Select("", "TablePosition")
                     If Not ResultRow.IsTableNumberNull Then
                         If ResultRow.TableNumber = Table.TableNumber Then
                             ResultRow.TablePosition = Position
@@ -331,7 +349,7 @@ Public Class frmTables
         ' DoDragDrop blocks until the drop ends and returns Move only when a target accepted it.
         Effect = lsv.DoDragDrop(DragDropObject, Effect)
 
-        If Effect = DragDropEffects.Move Then DoFreePlayersMouseMove()
+        If Effect = DragDropEffects.Move Then AfterDrag(AddressOf DoFreePlayersMouseMove)
 
     End Sub
 
@@ -370,7 +388,7 @@ Public Class frmTables
         'Position neu zuordnen
         Dim Position As Integer = 1
         Dim Row As dsSkatAs.ResultsRow
-        For Each Row In ResultsDT.Rows
+        For Each Row In ResultsDT.Select("", "TablePosition")
             If Not Row.IsTableNumberNull Then
                 If Row.TableNumber = Table.TableNumber Then
                     Row.TablePosition = Position
@@ -399,7 +417,8 @@ Public Class frmTables
     End Sub
 
     Private Sub lsvFreePlayers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lsvFreePlayers.DragDrop
-        DoFreePlayersDragDrop(New System.Guid(e.Data.GetData("MResult_GUID").ToString))
+        Dim MResult_GUID As New System.Guid(e.Data.GetData("MResult_GUID").ToString)
+        AfterDrag(Sub() DoFreePlayersDragDrop(MResult_GUID))
     End Sub
 
 #End Region
