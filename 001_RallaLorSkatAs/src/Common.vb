@@ -125,4 +125,18 @@ Public Class Common
 			Return AnzahlDreiertische
 		End If
 	End Function
+
+	''' <summary>
+	''' Runs Drop once a drag is over, at the next Application.Idle: mono's ListView still reads the
+	''' dragged item after DoDragDrop returns, so the list the drag started from must not change
+	''' before (DoDragDrop runs even a BeginInvoke before it returns).
+	''' </summary>
+	Public Shared Sub AfterDrag(ByVal Drop As MethodInvoker)
+		Dim Idle As EventHandler = Nothing
+		Idle = Sub(sender As Object, e As EventArgs)
+				   RemoveHandler Application.Idle, Idle
+				   Drop()
+			   End Sub
+		AddHandler Application.Idle, Idle
+	End Sub
 End Class

@@ -386,7 +386,7 @@ Public Class frmMembers
     ''' </summary>
     Private Sub lsvPlayers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lsvPlayers.DragDrop
 
-        AddHandler Application.Idle, AddressOf MoveAfterDrag
+        AfterDrag(Sub() MovePlayer(Me, Nothing))
 
     End Sub
 
@@ -437,17 +437,7 @@ Public Class frmMembers
     ''' btnAdd.Tag, which was set when the drag source was entered or its selection changed.
     ''' </summary>
     Private Sub lsvMembers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lsvMembers.DragDrop
-        AddHandler Application.Idle, AddressOf MoveAfterDrag
-    End Sub
-
-    ''' <summary>
-    ''' Both drops move the players once the drag is over, at the next Application.Idle: mono's
-    ''' ListView still reads the dragged item after DoDragDrop returns, and DoDragDrop runs even a
-    ''' BeginInvoke before it returns.
-    ''' </summary>
-    Private Sub MoveAfterDrag(ByVal sender As Object, ByVal e As System.EventArgs)
-        RemoveHandler Application.Idle, AddressOf MoveAfterDrag
-        MovePlayer(Me, Nothing)
+        AfterDrag(Sub() MovePlayer(Me, Nothing))
     End Sub
 
     Private Sub frmMembers_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing

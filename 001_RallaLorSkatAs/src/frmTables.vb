@@ -221,20 +221,6 @@ Public Class frmTables
     End Sub
 
 
-    ''' <summary>
-    ''' Runs Drop once the drag is over, at the next Application.Idle: mono's ListView still reads
-    ''' the dragged item after DoDragDrop returns, so the list the drag started from must not change
-    ''' before (DoDragDrop runs even a BeginInvoke before it returns).
-    ''' </summary>
-    Private Sub AfterDrag(ByVal Drop As MethodInvoker)
-        Dim Idle As EventHandler = Nothing
-        Idle = Sub(sender As Object, e As EventArgs)
-                   RemoveHandler Application.Idle, Idle
-                   Drop()
-               End Sub
-        AddHandler Application.Idle, Idle
-    End Sub
-
     Private Sub lsvTables_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lsvTables.DragDrop
         AfterDrag(Sub() DoTablesDragDrop(sender, e))
     End Sub
