@@ -49,6 +49,7 @@ namespace RallaLor.Framework.Tests
             {
                 db.ExecuteSQL("CREATE TABLE Members (" + audit + ", Name TEXT, Number INT)");
                 db.ExecuteSQL("CREATE TABLE CurrentKeys (" + audit + ", Entity TEXT, CurrentValue INT)");
+                db.ExecuteSQL("CREATE TABLE Persons (" + audit + ", Name TEXT, Age INT, Active BIT, Born DATETIME, Partner TEXT)");
             }));
         }
 
@@ -148,6 +149,29 @@ namespace RallaLor.Framework.Tests
 
                 db.DeleteDao(saved);
                 Assert.Throws<ObjectNotFoundException>(() => db.UpdateDao(saved));
+
+                // a save with nothing changed keeps ModifiedAt, so the next save goes through
+                Guid oid = Guid.NewGuid();
+                db.ExecuteSQL(Insert(oid.ToString("N"), "Carla"));
+                Member carla = (Member)db.UpdateDao(db.FindByPrimaryKey(new Member { OID = oid }));
+                carla.Name = "Carlotta";
+                carla.NameHasBeenSet = true;
+                db.UpdateDao(carla);
+            }));
+        }
+
+        [Fact]
+        public void PartnersAreReadAndKeptInDeleteCriteria()
+        {
+            Assert.Empty(MessageBoxes(() =>
+            {
+                Person anna = (Person)db.CreateDao(new Person { Name = "Anna" });
+                Person bernd = (Person)db.CreateDao(new Person { Name = "Bernd", Partner = anna });
+                Assert.Equal("Anna", ((Person)db.FindByCriteria(new Person { OID = bernd.OID }, true)[0]).Partner.Name);
+
+                // a partner that was never stored is no condition to drop: nothing is deleted
+                Assert.Throws<DataAccessException>(() => db.DeleteByCriteria(new Person { Name = "Bernd", Partner = new Person() }));
+                Assert.Equal(2, db.FindBySQL(new Person(), "SELECT * FROM Persons").Count);
             }));
         }
 
@@ -182,7 +206,14 @@ namespace RallaLor.Framework.Tests
                 Assert.Throws<NaturalKeyException>(() => Create("Anna"));
                 Assert.Equal(3, Create("Carla").Number);
                 Assert.Equal("Carla", ((Member)db.FindByCriteria(Number(3))[0]).Name);
+                db.ExecuteSQL("CREATE UNIQUE INDEX MemberNumbers ON Members (Number)");
+                db.ExecuteSQL("INSERT INTO Members (OID, Name, Number) VALUES ('x', 'Dora', 4)");
             }));
+
+            // an insert that the database refuses fails as a whole and gives its number back
+            Assert.Single(MessageBoxes(() => Assert.Throws<DataAccessException>(() => Create("Emil"))));
+            db.ExecuteSQL("DELETE FROM Members WHERE OID='x'");
+            Assert.Equal(4, Create("Emil").Number);
         }
 
         [Fact]

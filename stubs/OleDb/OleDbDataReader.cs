@@ -28,6 +28,11 @@ namespace OleDb
             return inner.GetName(ordinal);
         }
 
+        public void Close()
+        {
+            inner.Close();
+        }
+
         public bool Read()
         {
             try

@@ -114,7 +114,7 @@ namespace RallaLor.Framework.Db
         }
 
         /// <summary>
-        /// Liefert die geöffnete Datenbankverbindung oder null bei einem Fehler.
+        /// Liefert die geöffnete Datenbankverbindung; ein Fehler beim Öffnen wird gemeldet und weitergeworfen.
         /// </summary>
         /// <returns>OleDbConnection</returns>
         private OleDbConnection Connection
@@ -142,10 +142,9 @@ namespace RallaLor.Framework.Db
                 }
                 catch (Exception e)
                 {
-                    // Failure to open is reported to the user and yields null, so callers that
-                    // dereference Connection directly get a NullReferenceException instead.
+                    // Failure to open is reported to the user and rethrown to the caller.
                     GlobalExceptionHandler.GlobalExceptionHandler.ShowExceptionHandler(e, false);
-                    return null;
+                    throw;
                 }
 
             }
@@ -194,14 +193,16 @@ namespace RallaLor.Framework.Db
             }
     
             int affectedRows = 0;
-            // Only OleDbException is caught, shown with the statement, and turned into a result of
-            // 0 rows; the caller cannot tell this apart from a statement that matched nothing.
+            // Only OleDbException is caught and shown with the statement. Outside a transaction it
+            // is turned into a result of 0 rows; inside one it is rethrown, so the transaction is
+            // rolled back instead of committing partial work.
             try
             {
                 affectedRows = Cmd.ExecuteNonQuery();
             }catch(OleDbException exc) 
             {
                 MessageBox.Show(exc.Message + "\n" + SqlString);
+                if (transaction != null) throw;
             }
 
             return affectedRows;
@@ -323,7 +324,7 @@ namespace RallaLor.Framework.Db
             {
                 if (((EntityDao)criteria).OID != null)
                 {
-                    BaseDao dao = FindByPrimaryKey((EntityDao)criteria);
+                    BaseDao dao = FindByPrimaryKey((EntityDao)criteria, withParents);
                     if (dao != null)
                     {
                         results.Add(dao);
@@ -370,6 +371,7 @@ namespace RallaLor.Framework.Db
                     break;
                 }
             }
+            reader.Close();
 
             return results;
         }
@@ -407,6 +409,7 @@ namespace RallaLor.Framework.Db
                     break;
                 }
             }
+            reader.Close();
 
             return results;
         }
@@ -493,6 +496,7 @@ namespace RallaLor.Framework.Db
             {
                 results.Add(FillDao(min, reader, withParents));
             }
+            reader.Close();
                
             return results;
         }
@@ -527,10 +531,13 @@ namespace RallaLor.Framework.Db
 
             if (reader.Read())
             {
-                return (EntityDao)FillDao(criteria, reader, withParents);
+                EntityDao found = (EntityDao)FillDao(criteria, reader, withParents);
+                reader.Close();
+                return found;
             }
             else
             {
+                reader.Close();
                 return null;
             }
         }
@@ -588,9 +595,6 @@ namespace RallaLor.Framework.Db
 
                 sqlString.Append(" SET ");
 
-                daoToSave.ModifiedBy = "SYSTEM";
-                daoToSave.ModifiedAt = new DateTime(DateTime.Now.Ticks / TimeSpan.TicksPerSecond * TimeSpan.TicksPerSecond); // whole seconds, as stored
-
                 // Search the Haschanged-Attribute 
                 foreach (PropertyInfo hasBeenSetPropertyInfo in daoToSave.GetType().GetProperties())
                 {
@@ -630,10 +634,13 @@ namespace RallaLor.Framework.Db
                         }
                     }
                 }
-                // When no flag is set, nothing is written and ModifiedAt is left unchanged in the
-                // database, although the returned clone carries the new time.
+                // When no flag is set, nothing is written and ModifiedAt stays unchanged, in the
+                // database and in the returned clone.
                 if (updateString.Length > 0)
                 {
+                    daoToSave.ModifiedBy = "SYSTEM";
+                    daoToSave.ModifiedAt = new DateTime(DateTime.Now.Ticks / TimeSpan.TicksPerSecond * TimeSpan.TicksPerSecond); // whole seconds, as stored
+
                     updateString.Append(", [ModifiedBy]=?ModifiedBy?, ");
                     sqlString.Params.Add("ModifiedBy", daoToSave.ModifiedBy);
 
@@ -823,6 +830,15 @@ namespace RallaLor.Framework.Db
                             {
                                 whereBuilder.AddValue(propInfo.Name, parentDao.OID, "=");
                             }
+                            else
+                            {
+                                // A parent that was never stored: no row refers to it.
+                                throw new DataAccessException("Incomplete WHERE condition in DeleteByCriteria: " + propInfo.Name + " has no OID.");
+                            }
+                        }
+                        else
+                        {
+                            whereBuilder.AddValue(propInfo.Name, null, "=");
                         }
                     }
                     else
