@@ -1,3 +1,4 @@
+using System;
 using System.ComponentModel;
 using System.Windows.Forms;
 using RallaLor.Framework.Controls;
@@ -37,10 +38,14 @@ namespace RallaLor.Framework.Tests
                 grid.AddColumn("Name", "Name");
                 grid.AddColumn("Alter", "Age");
                 grid.DataSource = rs;
+                ListBox list = new ListBox { DisplayMember = "Name", DataSource = rs };
+                f.Controls.Add(list);
                 f.Show();
                 grid.Sort(grid.Columns[0], ListSortDirection.Descending);
                 Assert.Equal("cba", Names(rs));
                 Assert.Equal("c", grid.Rows[0].Cells[0].FormattedValue);
+                // another control bound to the list shows the new order too
+                Assert.Equal("c", list.GetItemText(list.Items[0]));
             }
         }
 
@@ -57,6 +62,14 @@ namespace RallaLor.Framework.Tests
             Assert.Equal("ab", Names(rs).Substring(2));
             ((IBindingList)rs).ApplySort(age, ListSortDirection.Descending);
             Assert.Equal("ba", Names(rs).Substring(0, 2));
+        }
+
+        [Fact]
+        public void OtherComparableTypesSortToo()
+        {
+            ResultSet rs = new ResultSet { TimeSpan.FromTicks(3), TimeSpan.FromTicks(1), TimeSpan.FromTicks(2) };
+            ((IBindingList)rs).ApplySort(TypeDescriptor.GetProperties(typeof(TimeSpan))["Ticks"], ListSortDirection.Ascending);
+            Assert.Equal(new object[] { TimeSpan.FromTicks(1), TimeSpan.FromTicks(2), TimeSpan.FromTicks(3) }, rs.ToArray());
         }
     }
 }

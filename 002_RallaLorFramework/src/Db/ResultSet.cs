@@ -35,8 +35,9 @@ namespace RallaLor.Framework.Db {
 
             // This sorts the current contents once. ArrayList.Sort is not stable, so rows that
             // compare equal may change their relative order. Items added later are not placed in
-            // sort order.
+            // sort order. Bound controls are told to read the list anew.
             Sort(new DataComparer(property, direction));
+            if (ListChanged != null) ListChanged(this, new ListChangedEventArgs(ListChangedType.Reset, -1));
         }
 
         // The Find method is not supported.
@@ -75,7 +76,7 @@ namespace RallaLor.Framework.Db {
             throw new NotSupportedException();
         }
 
-        // ListChanged events are not provided.
+        // ListChanged is raised only when a sort is applied.
         public bool SupportsChangeNotification {
             get {
                 return false;
@@ -131,8 +132,8 @@ namespace RallaLor.Framework.Db {
                 object yValue = mProperty.GetValue(y);
 
                 Type type;
-                // The result stays 0 for unhandled types. The final line flips the sign for
-                // descending, e.g. int 3 vs 5 gives -1 ascending and 1 descending.
+                // The final line flips the sign for descending, e.g. int 3 vs 5 gives -1 ascending
+                // and 1 descending.
                 int result = 0;
 
                 //if one value is null
@@ -174,10 +175,10 @@ namespace RallaLor.Framework.Db {
 
                     //fields of entities are never nullable, but it can occur, to get the value of null from the select statement
                     if (type.Equals(typeof(string))) {
-                        // Only string, decimal, DateTime, bool, int and Guid are compared. Any
-                        // other type leaves result at 0, so all rows count as equal. The casts
-                        // assume the runtime value matches the property type. String CompareTo
-                        // uses the current culture.
+                        // string, decimal, DateTime, bool, int and Guid are compared by type, any
+                        // other comparable type (long, double, an enum) below. The casts assume
+                        // the runtime value matches the property type. String CompareTo uses the
+                        // current culture.
                         result = ((string)xValue).CompareTo((string)yValue);
                     }
 
@@ -200,6 +201,10 @@ namespace RallaLor.Framework.Db {
 
                     if (type.Equals(typeof(Guid))) {
                         result = ((Guid)xValue).CompareTo((Guid)yValue);
+                    }
+
+                    if (result == 0 && xValue is IComparable) {
+                        result = ((IComparable)xValue).CompareTo(yValue);
                     }
 
                 }
