@@ -15,14 +15,18 @@ namespace RallaLor.Framework.Tests
         {
             TcpListener listener = new TcpListener(IPAddress.Loopback, 0);
             listener.Start();
-            // the server answers one line, then reports whether the client closed the connection
+            // the server answers one line in two parts, then reports whether the client closed the connection
             Task<string> server = Task.Run(() =>
             {
                 using (TcpClient client = listener.AcceptTcpClient())
                 {
                     NetworkStream stream = client.GetStream();
                     string line = new StreamReader(stream).ReadLine();
-                    byte[] answer = System.Text.Encoding.UTF8.GetBytes("Antwort auf " + line + "\r\n");
+                    Thread.Sleep(100);
+                    byte[] answer = System.Text.Encoding.UTF8.GetBytes("Antwort auf ");
+                    stream.Write(answer, 0, answer.Length);
+                    Thread.Sleep(100);
+                    answer = System.Text.Encoding.UTF8.GetBytes(line + "\r\n");
                     stream.Write(answer, 0, answer.Length);
                     return line + (stream.Read(new byte[1], 0, 1) == 0 ? " geschlossen" : " offen");
                 }
@@ -33,12 +37,7 @@ namespace RallaLor.Framework.Tests
             telnet.Port = ((IPEndPoint)listener.LocalEndpoint).Port;
             Assert.True(telnet.Connect());
             telnet.Send("Grüß Gott\r\n");
-            string response = "";
-            for (int i = 0; i < 100 && !response.EndsWith("\n"); i++)
-            {
-                Thread.Sleep(20);
-                response += telnet.Receive();
-            }
+            string response = telnet.Receive();
             telnet.Disconnect();
 
             Assert.Equal("Antwort auf Grüß Gott\r\n", response);

@@ -33,11 +33,13 @@ namespace RallaLor.Framework.Net
 
         public bool Connect()
         {
-            // A missing host or a port outside 1 to 65533 returns false without any network call.
-            if (host != null && host.Length > 0 && port > 0 && port < 65534)
+            // A missing host or a port outside 1 to 65535 returns false without any network call.
+            if (host != null && host.Length > 0 && port > 0 && port <= IPEndPoint.MaxPort)
             {
-                // DNS failures and refused connections throw from here rather than returning
-                // false; an empty address list leaves socket null, so the next line throws.
+                // DNS failures and a refused last address throw from here rather than returning
+                // false; an empty address list leaves socket null, so the next line throws. The
+                // socket before is closed first.
+                if (socket != null) socket.Close();
                 socket = ConnectSocket(host, port);
                 return socket.Connected;
             }
@@ -65,7 +67,18 @@ namespace RallaLor.Framework.Net
                 Socket tempSocket =
                     new Socket(ipe.AddressFamily, SocketType.Stream, ProtocolType.Tcp);
 
-                tempSocket.Connect(ipe);
+                try
+                {
+                    tempSocket.Connect(ipe);
+                }
+                catch (SocketException)
+                {
+                    // Refused or unreachable: the next address is tried; the last one's failure
+                    // goes to the caller.
+                    tempSocket.Close();
+                    if (address.Equals(hostEntry.AddressList[hostEntry.AddressList.Length - 1])) throw;
+                    continue;
+                }
 
                 if (tempSocket.Connected)
                 {
@@ -88,6 +101,7 @@ namespace RallaLor.Framework.Net
             if (socket != null && socket.Connected)
             {
                 socket.Disconnect(false);
+                socket.Close();
             }
         }
 
@@ -110,7 +124,8 @@ namespace RallaLor.Framework.Net
         }
 
         ///<summary>
-        /// Returns the string response of the command server.
+        /// Returns the string response of the command server: all that arrives until it pauses
+        /// for half a second or closes the connection.
         ///</summary>
         ///<returns>Response string of the command server.
         ///</returns>
@@ -123,7 +138,7 @@ namespace RallaLor.Framework.Net
 
             do 
             {
-                if (socket.Available > 0)
+                if (socket.Available > 0 || socket.Poll(500000, SelectMode.SelectRead))
                 {
                     // Retrieve the first 256 bytes sent by the server.
                     retval = socket.Receive(serverbuff, serverbuff.Length, SocketFlags.None);
