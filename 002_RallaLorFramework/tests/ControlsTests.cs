@@ -43,6 +43,11 @@ namespace RallaLor.Framework.Tests
                 Assert.True(number.isChanged);
                 number.CausesIsChanged = false;
                 Assert.False(number.isChanged);
+                // a format with group separators writes text that the box takes
+                number.Value = 1234;
+                number.FormatString = "#,##0";
+                Assert.Equal("1.234", number.Text);
+                Assert.Equal(1234, number.Value);
 
                 // the German application culture, whatever the desktop says
                 amount.Value = 1.5m;

@@ -311,7 +311,7 @@ namespace RallaLor.Framework.Controls
                         object d;
                         try
                         {
-                            d = decimal.Parse(this.Text, Constants.Culture);
+                            d = decimal.Parse(this.Text, NumberStyles.Float | NumberStyles.AllowThousands, Constants.Culture);
                         }
                         catch
                         {
@@ -323,7 +323,7 @@ namespace RallaLor.Framework.Controls
                         object i;
                         try
                         {
-                            i = int.Parse(this.Text, Constants.Culture);
+                            i = int.Parse(this.Text, NumberStyles.Integer | NumberStyles.AllowThousands, Constants.Culture);
                         }
                         catch
                         {
@@ -377,12 +377,16 @@ namespace RallaLor.Framework.Controls
             mToolTip.RemoveAll();
         }
 
-        /// <summary>
-        /// The base handler is not called, so KeyDown event subscribers are never raised.
-        /// </summary>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) mToolTip.Dispose();
+            base.Dispose(disposing);
+        }
+
         protected override void OnKeyDown(KeyEventArgs e)
         {
             this.HideToolTip();
+            base.OnKeyDown(e);
         }
 
         /// <summary>
@@ -426,14 +430,15 @@ namespace RallaLor.Framework.Controls
             // start typing a negative number.
             if ("-".Equals(value) || value.Length == 0) return true;
             int i;
-            return int.TryParse(value, NumberStyles.Integer, Constants.Culture, out i);
+            // Group separators are allowed, as a format string such as "#,##0" writes them.
+            return int.TryParse(value, NumberStyles.Integer | NumberStyles.AllowThousands, Constants.Culture, out i);
         }
         private bool IsDecimal(string value)
         {
             if ("-".Equals(value) || value.Length == 0) return true;
             decimal d;
-            // Float style accepts exponents, so "1e3" is allowed while typing.
-            return decimal.TryParse(value, NumberStyles.Float, Constants.Culture, out d);
+            // Float style accepts exponents, so "1e3" is allowed while typing, and Value reads it.
+            return decimal.TryParse(value, NumberStyles.Float | NumberStyles.AllowThousands, Constants.Culture, out d);
         }
         #endregion
 

@@ -172,6 +172,7 @@ namespace RallaLor.Framework.Gui
                 this.InitializeForm();
                 this.FillData();
             }
+            base.OnShown(e);
         }
 
         protected void HandleUpdate(BaseDao dao)
@@ -190,6 +191,7 @@ namespace RallaLor.Framework.Gui
         /// </summary>
         protected override void OnResize(EventArgs e)
         {
+            base.OnResize(e);
             this.grdLister.Width = this.ClientSize.Width - 12 - 12;   // links- rechts- Lister-Abstand: 12px
             this.grdLister.Height = this.ClientSize.Height - 12 - (this.ClientSize.Height - this.btnClose.Top) - 12; // Buttons-Höhe und Lister-Button-Abstand: 12px
         }
