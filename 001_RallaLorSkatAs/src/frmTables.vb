@@ -134,8 +134,8 @@ Public Class frmTables
     End Sub
 
     ''' <summary>
-    ''' Needs a selected table item: the caption and lsvPlayers.Tag come from the selection, not
-    ''' from TischNr. lsvPlayers.Tag is how every later handler finds the shown table.
+    ''' Shows table TischNr, the TischNr-th item of lsvTables, whether it is selected or not.
+    ''' lsvPlayers.Tag is how every later handler finds the shown table.
     ''' </summary>
     Private Sub FillPlayers(ByVal TischNr As Integer)
         Me.Cursor = Cursors.WaitCursor
@@ -143,8 +143,8 @@ Public Class frmTables
         Dim FreePlayerItem As ListViewItem
         Dim Players(4) As dsSkatAs.ResultsRow
         Dim PlayerRow As dsSkatAs.PlayersRow
-        Headline.Caption = "Spieler an Tisch " & CType(lsvTables.SelectedItems(0).Tag, AssignPlayerTable).TableNumber.ToString
-        lsvPlayers.Tag = lsvTables.SelectedItems(0)
+        Headline.Caption = "Spieler an Tisch " & CType(lsvTables.Items(TischNr - 1).Tag, AssignPlayerTable).TableNumber.ToString
+        lsvPlayers.Tag = lsvTables.Items(TischNr - 1)
         lsvPlayers.BeginUpdate()
         lsvPlayers.Items.Clear()
         For Each ResultRow In ResultsDT.Rows
@@ -663,8 +663,8 @@ Public Class frmTables
             ' When the table becomes full, selection moves to the next table so the next
             ' double-click fills it. The last table does not wrap around.
             If Table.PlayerCount = Table.MaxPlayers Then
-                If lsvTables.SelectedItems.Item(0).Index < lsvTables.Items.Count - 1 Then
-                    Dim ZuordnungsTisch As Integer = lsvTables.SelectedItems.Item(0).Index
+                If CType(lsvPlayers.Tag, ListViewItem).Index < lsvTables.Items.Count - 1 Then
+                    Dim ZuordnungsTisch As Integer = CType(lsvPlayers.Tag, ListViewItem).Index
                     lsvTables.Items.Item(ZuordnungsTisch).Selected = False
                     lsvTables.Items.Item(ZuordnungsTisch + 1).Selected = True
                     lsvTables_Click(Me, Nothing)
