@@ -393,7 +393,8 @@ Public Class frmTables
         'In List View
         Dim PlayerRow As dsSkatAs.PlayersRow = DataAccess.PlayerLookUp(ResultRow.Player_GUID)
         ' The free entry gets the Result_GUID Tag that a later drag reads.
-        Dim PlayerItem As ListViewItem = lsvFreePlayers.Items.Add(PlayerRow.LastName & ", " & PlayerRow.FirstName)
+        Dim PlayerItem As ListViewItem = lsvFreePlayers.Items.Add(PlayerRow.LastName)
+        PlayerItem.SubItems.Add(PlayerRow.FirstName)
         PlayerItem.Tag = ResultRow.Result_GUID
         PlayerItem.ImageIndex = 0
         Dim Color As New ColorChanger
