@@ -451,6 +451,7 @@ Public Class frmTourney
                 PlayerRow = CType(ResultRow(0), dsSkatAs.ResultsRow)
                 PlayerRow.TableNumber = CountTables
                 PlayerRow.TablePosition = TablePosition
+                PlayerRow.Writer = False
             Next
         Next
 
@@ -471,6 +472,7 @@ Public Class frmTourney
                 PlayerRow = CType(ResultRow(0), dsSkatAs.ResultsRow)
                 PlayerRow.TableNumber = CountTables
                 PlayerRow.TablePosition = TablePosition
+                PlayerRow.Writer = False
             Next
         Next
 
@@ -563,6 +565,7 @@ Public Class frmTourney
                 For Each Item In lsvSeries.SelectedItems
                     Dim EditDialog As New frmEditResult
                     Dim rev As DialogResult = EditDialog.ShowDialog(Tourney_GUID, CType(cmbSeries.SelectedItem.ToString, Integer), CType(Item.Tag, Integer))
+                    EditDialog.Dispose()
                     If rev = Windows.Forms.DialogResult.OK Then ItemChanged = True
                 Next
                 If ItemChanged = True Then
