@@ -216,6 +216,19 @@ Public Class PrintTests
         Assert.All(Printed, Sub(Page) Assert.Contains("Serie: Tisch Nr:" & vbLf, Page))
     End Sub
 
+    ''' <summary>
+    ''' The print data takes a copy of a table: the caller's keeps its name and can join a DataSet.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintDataLeavesTheCallersTableAsItWas()
+        Dim Players As dsSkatAs.PlayersDataTable = DataAccess.GetPlayerDT("SELECT * FROM Players")
+        Dim Data As New PrintFramework.DataCreator
+        Data.AddDataTable(Players, "players")
+        Assert.Equal("Players", Players.TableName)
+        Call New DataSet().Tables.Add(Players)
+        Assert.Contains("<players><tablemeta><columns>9</columns><rows>7</rows><filled>true</filled></tablemeta><tabledata>", Data.ToXml.OuterXml)
+    End Sub
+
 #Region " Hilfsmittel "
 
     ''' <summary>

@@ -32,10 +32,9 @@ Public Class DataCreator
     Public Sub AddDataTable(ByVal DT As DataTable, ByVal TableName As String)
         Dim x As New DataSet()
         x.DataSetName = "tabledata"
-        Dim table As DataTable = DT
-        ' A DataTable can belong to only one DataSet, and adding one that already belongs
-        ' elsewhere throws, so such a table is copied first.
-        If table.DataSet IsNot Nothing Then table = DT.Copy()
+        ' A copy is renamed and added: the caller's table keeps its name, and one without a
+        ' DataSet stays free to join one later (a DataTable can belong to only one DataSet).
+        Dim table As DataTable = DT.Copy()
         table.TableName = "element"
         x.Tables.Add(table)
 
