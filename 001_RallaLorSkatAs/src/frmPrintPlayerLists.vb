@@ -50,6 +50,9 @@ Public Class frmPrintPlayerLists
 
   Private m_pd As PrintDocument = New PrintDocument
   Private m_intCurrentPage As Integer
+  ' Where the page counter starts. Each print job of the document begins there again: the
+  ' dialog's, the preview's and that of the preview window's own print button.
+  Private m_intFirstPage As Integer
 
   Private Tourney_GUID As Guid
   Private Series As Integer
@@ -143,6 +146,7 @@ Public Class frmPrintPlayerLists
     End With
 
     AddHandler m_pd.PrintPage, AddressOf m_pd_PrintPage
+    AddHandler m_pd.BeginPrint, Sub() m_intCurrentPage = m_intFirstPage
   End Sub
 
   Private Sub cboPrinters_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPrinters.SelectedIndexChanged
@@ -452,19 +456,19 @@ Public Class frmPrintPlayerLists
     If Me.txtValidating = False Then Exit Sub
 
     If Me.pnlBlanko.Visible Then
-      m_intCurrentPage = 0
+      m_intFirstPage = 0
     Else
       If Me.radTables.Checked Then
         ' Set to one less than From, because PrintPage increments the counter before drawing.
-        m_intCurrentPage = CType(Me.txtFrom.Text, Integer) - 1
+        m_intFirstPage = CType(Me.txtFrom.Text, Integer) - 1
       Else
-        m_intCurrentPage = 0
+        m_intFirstPage = 0
       End If
     End If
 
     m_pd.Print()
-    ' The dialog closes after printing. Preview leaves it open, and each click resets the page
-    ' counter again.
+    ' The dialog closes after printing. Preview leaves it open, and each click sets the first
+    ' page again.
     Me.Close()
   End Sub
 
@@ -472,12 +476,12 @@ Public Class frmPrintPlayerLists
     If Me.txtValidating = False Then Exit Sub
 
     If Me.pnlBlanko.Visible Then
-      m_intCurrentPage = 0
+      m_intFirstPage = 0
     Else
       If Me.radTables.Checked Then
-        m_intCurrentPage = CType(Me.txtFrom.Text, Integer) - 1
+        m_intFirstPage = CType(Me.txtFrom.Text, Integer) - 1
       Else
-        m_intCurrentPage = 0
+        m_intFirstPage = 0
       End If
     End If
 
@@ -525,10 +529,10 @@ Public Class frmPrintPlayerLists
   Private Sub btnPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPageSetup.Click
     With New PageSetupDialog
       .PrinterSettings = Me.m_pd.PrinterSettings
-      ' The dialog is given m_pd's own page settings object, and the margins are converted in
-      ' place before it opens.
+      ' The dialog is given m_pd's own page settings object and changes it only on OK. Where it
+      ' shows the margins in millimeters, it converts them to and from hundredths of an inch itself.
       .PageSettings = Me.m_pd.DefaultPageSettings
-      .PageSettings.Margins = PrinterUnitConvert.Convert(.PageSettings.Margins, PrinterUnit.ThousandthsOfAnInch, PrinterUnit.HundredthsOfAMillimeter)
+      .EnableMetric = True
       If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
         SelectPrinter(Me.cboPrinters, .PrinterSettings.PrinterName)
       End If

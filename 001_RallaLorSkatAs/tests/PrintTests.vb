@@ -138,17 +138,24 @@ Public Class PrintTests
         Assert.StartsWith("Ergebnis Serie 1, Tisch 2" & vbLf, Assert.Single(Printed))
     End Sub
 
+    ''' <summary>
+    ''' Page setup, cancelled and then confirmed, keeps the margins. After the preview the sheets
+    ''' print from the dialog and from what the preview window's own print button does (mono's
+    ''' prints nothing): the document's Print.
+    ''' </summary>
     <Fact>
     Public Sub ScoreSheetsForAllTablesReachThePrinter()
         Dim Form As New frmPrintPlayerLists
+        Dim Document As Drawing.Printing.PrintDocument = CType(GetType(frmPrintPlayerLists).GetField("m_pd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), Drawing.Printing.PrintDocument)
         Dim Seen As New List(Of String)
         Dim Titles As List(Of String) = Nothing
+        Dim Setups As Integer = 0
         ' The preview is closed once it has drawn its pages, as a user would close it.
         Dim Previewed As Boolean = False
-        AddHandler CType(GetType(frmPrintPlayerLists).GetField("m_pd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), Drawing.Printing.PrintDocument).EndPrint, Sub() Previewed = True
+        AddHandler Document.EndPrint, Sub() Previewed = True
         Dim Printed As List(Of String) = Printer(Sub() Titles = WithDialogs(Sub() Form.ShowDialog(Tourney_GUID, 1, "Herbstpokal", "Serie 1"),
                                                                               Sub(Window As Form)
-                                                                                  If Window IsNot Form Then
+                                                                                  If TypeOf Window Is PrintPreviewDialog Then
                                                                                       Dim Deadline As Date = Now.AddSeconds(10)
                                                                                       Do Until Previewed OrElse Now > Deadline
                                                                                           Application.DoEvents()
@@ -156,21 +163,33 @@ Public Class PrintTests
                                                                                       Seen.Add(Window.GetType.Name & " " & Previewed)
                                                                                       Window.Close()
                                                                                       Return
+                                                                                  ElseIf Window IsNot Form Then
+                                                                                      Setups += 1
+                                                                                      Press(If(Setups = 1, "Cancel", "OK"))(Window)
+                                                                                      Return
                                                                                   End If
                                                                                   Seen.Add(Form.cboPrinters.Text)
                                                                                   Seen.Add(Form.radAll.Checked.ToString)
+                                                                                  For Each Setup As Integer In {1, 2}
+                                                                                      Form.btnPageSetup.PerformClick()
+                                                                                      Seen.Add(Document.DefaultPageSettings.Margins.ToString)
+                                                                                  Next
                                                                                   Form.btnPreview.PerformClick()
+                                                                                  Document.Print()
                                                                                   Form.btnPrint.PerformClick()
                                                                               End Sub))
-        ' the preview opens over the dialog
-        Assert.Equal({"Spiellisten drucken", ""}, Titles)
-        Assert.Equal({"PDF", "True", "PrintPreviewDialog True"}, Seen)
-        ' one sheet per table, with its number and the players seated there
-        Assert.Equal(2, Printed.Count)
-        Assert.Contains("Serie: 1 Tisch Nr: 1", Printed(0))
-        Assert.Contains("Spieler, Anton Spieler, Berta Spieler, Cäsar Spieler, Dora", Printed(0))
-        Assert.Contains("Serie: 1 Tisch Nr: 2", Printed(1))
-        Assert.Contains("Spieler, Ernst Spieler, Frieda Spieler, Gustav", Printed(1))
+        ' page setup and the preview open over the dialog
+        Assert.Equal({"Spiellisten drucken", "Page Setup", "Page Setup", ""}, Titles)
+        Dim Margins As String = "[Margins Left=39 Right=39 Top=39 Bottom=39]"
+        Assert.Equal({"PDF", "True", Margins, Margins, "PrintPreviewDialog True"}, Seen)
+        ' from each print one sheet per table, with its number and the players seated there
+        Assert.Equal(4, Printed.Count)
+        For i As Integer = 0 To 2 Step 2
+            Assert.Contains("Serie: 1 Tisch Nr: 1", Printed(i))
+            Assert.Contains("Spieler, Anton Spieler, Berta Spieler, Cäsar Spieler, Dora", Printed(i))
+            Assert.Contains("Serie: 1 Tisch Nr: 2", Printed(i + 1))
+            Assert.Contains("Spieler, Ernst Spieler, Frieda Spieler, Gustav", Printed(i + 1))
+        Next
     End Sub
 
     ''' <summary>
