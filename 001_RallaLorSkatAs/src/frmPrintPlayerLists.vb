@@ -95,7 +95,7 @@ Public Class frmPrintPlayerLists
     Me.txtFreeText.Text = Settings.FreeText
 
     Cursor.Current = Cursors.Default
-    ShowDialog()
+    Return ShowDialog()
   End Function
 
 
@@ -108,7 +108,7 @@ Public Class frmPrintPlayerLists
     Me.pnlBlanko.Visible = True
 
     Cursor.Current = Cursors.Default
-    ShowDialog()
+    Return ShowDialog()
   End Function
 
   Private Sub frmPrintPlayerLists_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -494,6 +494,7 @@ Public Class frmPrintPlayerLists
       .Icon = Me.Icon
       .WindowState = FormWindowState.Maximized
       .ShowDialog(Me)
+      .Dispose()
     End With
     Me.m_pd.PrintController = Controller
   End Sub
