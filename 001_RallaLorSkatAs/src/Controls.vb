@@ -30,7 +30,7 @@ Public Class ProgressStatusBar
                 rec = StatusBarDrawItemEventArgs.Bounds
                 Brush = New SolidBrush(Panel.ForeColor)
                 rec.Width = lv
-                StatusBarDrawItemEventArgs.Graphics.FillRegion(Brush, New Region(rec))
+                StatusBarDrawItemEventArgs.Graphics.FillRectangle(Brush, rec)
                 boldFont = New Font(StatusBarDrawItemEventArgs.Font, FontStyle.Bold)
 
                 If Panel.AutoShowTextValue = True Then
@@ -47,12 +47,16 @@ Public Class ProgressStatusBar
                     ' to the filled part, so it changes colour where the bar ends.
                     StatusBarDrawItemEventArgs.Graphics.DrawString(Panel.PanelText, boldFont, strBrush, rectStr)
                     strBrush.Color = Color.White
-                    ' The white text runs from its left edge to the end of the fill, plus 5 px.
-                    rectStr.Width = StatusBarDrawItemEventArgs.Bounds.X + lv - rectStr.X + 5
+                    ' The white text is clipped to the fill, not laid out in a narrower rectangle.
+                    Dim State As GraphicsState = StatusBarDrawItemEventArgs.Graphics.Save()
+                    StatusBarDrawItemEventArgs.Graphics.SetClip(rec, CombineMode.Intersect)
                     StatusBarDrawItemEventArgs.Graphics.DrawString(Panel.PanelText, boldFont, strBrush, rectStr)
+                    StatusBarDrawItemEventArgs.Graphics.Restore(State)
+                    strBrush.Dispose()
 
                 End If
                 Brush.Dispose()
+                boldFont.Dispose()
             Else
                 MyBase.OnDrawItem(StatusBarDrawItemEventArgs)
             End If
