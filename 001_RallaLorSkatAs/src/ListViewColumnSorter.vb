@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Compares ListViewItems by the text in column SortColumn; index 0 is the item text itself.
-''' Descending order swaps x and y.
+''' Descending order swaps x and y. SortNumeric compares the texts as numbers (Val).
 ''' </summary>
 Public Class ListviewColumnSorter
     Implements IComparer
@@ -14,16 +14,16 @@ Public Class ListviewColumnSorter
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         If SortAsc Then
             If SortNumeric Then
-                Return String.Compare(DirectCast(x, ListViewItem).SubItems(SortColumn).Text, _
-                                      DirectCast(y, ListViewItem).SubItems(SortColumn).Text)
+                Return Val(DirectCast(x, ListViewItem).SubItems(SortColumn).Text).CompareTo( _
+                       Val(DirectCast(y, ListViewItem).SubItems(SortColumn).Text))
             Else
                 Return String.Compare(DirectCast(x, ListViewItem).SubItems(SortColumn).Text, _
                                       DirectCast(y, ListViewItem).SubItems(SortColumn).Text)
             End If
         Else
             If SortNumeric Then
-                Return String.Compare(DirectCast(y, ListViewItem).SubItems(SortColumn).Text, _
-                                      DirectCast(x, ListViewItem).SubItems(SortColumn).Text)
+                Return Val(DirectCast(y, ListViewItem).SubItems(SortColumn).Text).CompareTo( _
+                       Val(DirectCast(x, ListViewItem).SubItems(SortColumn).Text))
             Else
                 Return String.Compare(DirectCast(y, ListViewItem).SubItems(SortColumn).Text, _
                                       DirectCast(x, ListViewItem).SubItems(SortColumn).Text)

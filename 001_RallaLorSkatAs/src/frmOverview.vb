@@ -298,6 +298,8 @@ Public Class frmOverview
     Private Sub lsv_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsvTourney.ColumnClick, lsvResults.ColumnClick
         Dim lsv As ListView = sender
         Dim Sorter As New ListviewColumnSorter(e.Column, True)
+        ' Platz, Tisch, Pos., Gew., Verl., Punkte and Ergebnis hold numbers.
+        Sorter.SortNumeric = lsv Is lsvResults AndAlso Array.IndexOf(New Integer() {1, 4, 5, 6, 7, 8, 9}, e.Column) >= 0
         ' A second click on the column already sorted inverts the direction. A click on any other
         ' column starts with the direction passed to the constructor.
         If Not lsv.ListViewItemSorter Is Nothing AndAlso CType(lsv.ListViewItemSorter, ListviewColumnSorter).SortColumn = Sorter.SortColumn Then

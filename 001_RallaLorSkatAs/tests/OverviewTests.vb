@@ -75,6 +75,9 @@ Public Class OverviewTests
             Assert.Contains("Becker", Rows(0)(2) & Rows(1)(2))
             Assert.Equal(New String() {"3", "Dietrich", "2", "145"}, Pick(Rows(2), 1, 2, 6, 9))
             Assert.Equal(New String() {"6", "Fuchs", "2", "40", "Nein"}, Pick(Rows(5), 1, 2, 6, 9, 10))
+            ' Ergebnis sorts as numbers: 40 and 90 before 100.
+            PlayersTests.ClickColumn(Overview.lsvResults, 9)
+            Assert.Equal(New String() {"40", "90", "100"}, New String() {Overview.lsvResults.Items(0).SubItems(9).Text, Overview.lsvResults.Items(1).SubItems(9).Text, Overview.lsvResults.Items(2).SubItems(9).Text})
 
             Choose(Overview, Root.Nodes(0).Nodes(0))
             Assert.False(Overview.btnPrint.Enabled)
