@@ -21,6 +21,9 @@ Public Class frmEditTourney
         If Not TourneyRow.IsTourneyDateNull Then
             dtpTourneyDate.Checked = True
             dtpTourneyDate.Value = TourneyRow.TourneyDate
+        Else
+            ' frmTourneys edits several tourneys with one form, so a date ticked before is cleared.
+            dtpTourneyDate.Checked = False
         End If
         txtRemark.Text = TourneyRow.Remark
 

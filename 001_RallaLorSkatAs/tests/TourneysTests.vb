@@ -104,6 +104,27 @@ Public Class TourneysTests
     End Sub
 
     ''' <summary>
+    ''' OK on a tourney without a date, edited after a dated one, keeps it without a date.
+    ''' </summary>
+    <Fact>
+    Public Sub EditKeepsAMissingDate()
+        NewDatabase()
+        AddTourney("Datiert", New Date(2008, 3, 1))
+        AddTourney("Ohne")
+        Dim Tourneys As New frmTourneys
+        Try
+            Tourneys.Show()
+            For Each Item As ListViewItem In Tourneys.lsvTourney.Items
+                Item.Selected = True
+            Next
+            WithDialogs(Sub() Tourneys.btnEdit.PerformClick(), PlayersTests.Answer(Sub(Edit As frmEditTourney) Edit.btnSave.PerformClick()))
+            Assert.True(DataAccess.GetTourneyDT("SELECT * FROM Tourneys WHERE Name='Ohne'")(0).IsTourneyDateNull)
+        Finally
+            Tourneys.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' "No" deletes nothing; "Yes" deletes the selected tourney and its results, not the others'.
     ''' </summary>
     <Fact>
