@@ -106,7 +106,12 @@ Partial Public Class frmPlayersInput
                     Try
                         ' More cells than the eight columns raise ArgumentException. Rows pasted
                         ' before that point stay in the table.
-                        ds.Rows.Add(arCells)
+                        Dim row As DataRow = ds.Rows.Add(arCells)
+                        ' Rows.Add skips the column checks, so each filled cell is set once more;
+                        ' an empty cell stays empty.
+                        For i As Integer = 0 To arCells.Length - 1
+                            If arCells(i) <> "" Then row(i) = arCells(i)
+                        Next
                     Catch ex As ArgumentException
                         MessageBox.Show("Die eingefügten Daten haben zuviele Spalten.", "Einfügefehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit For
@@ -195,6 +200,8 @@ Partial Public Class frmPlayersInput
     Private Sub ds_RowChanging(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs) Handles ds.RowChanging
         If IsDBNull(e.Row(0)) OrElse e.Row(0) = "" Then
             e.Row.SetColumnError(0, "Der Nachname darf nicht leer sein.")
+        ElseIf e.Row(0).Length > 50 Then
+            e.Row.SetColumnError(0, "Der Nachname darf nicht länger als 50 Zeichen sein.")
         Else
             e.Row.SetColumnError(0, "")
         End If

@@ -262,7 +262,8 @@ Public Class PlayersTests
 
     ''' <summary>
     ''' An empty clipboard pastes nothing. Pasting skips lines without a tab, marks a pasted row
-    ''' without last name, and stops with a message at a line with more cells than columns.
+    ''' without last name or with a birthday that is no date, and stops with a message at a line
+    ''' with more cells than columns.
     ''' </summary>
     <Fact>
     Public Sub PasteSkipsLinesAndStopsAtTooManyColumns()
@@ -273,14 +274,15 @@ Public Class PlayersTests
             Input.btnPasteFromExcel.PerformClick()
             Assert.Equal(0, InputRows(Input).Rows.Count)
 
-            Clipboard.SetText("Albers" & vbTab & "Hans" & vbLf & "ohne Tab" & vbLf & vbTab & "Eva" & vbLf & _
+            Clipboard.SetText("Albers" & vbTab & "Hans" & vbLf & "ohne Tab" & vbLf & vbTab & "Eva" & vbLf & "Bauer" & vbTab & vbTab & vbTab & "kein Datum" & vbLf & _
                               String.Join(vbTab, New String(8) {}) & vbLf & "Zuletzt" & vbTab & "Otto")
             Assert.Equal("Einfügefehler", String.Join("|", WithDialogs(Sub() Input.btnPasteFromExcel.PerformClick(), AddressOf CloseWindow)))
             Dim Rows As DataTable = InputRows(Input)
-            Assert.Equal(2, Rows.Rows.Count)
+            Assert.Equal(3, Rows.Rows.Count)
             Assert.Equal("Albers", CStr(Rows.Rows(0)("Nachname")))
             Assert.Equal("", Rows.Rows(0).GetColumnError(0))
             Assert.Equal("Der Nachname darf nicht leer sein.", Rows.Rows(1).GetColumnError(0))
+            Assert.Equal("Sie haben kein gültiges Datum eingegeben oder das Datum liegt in der Zukunft.", Rows.Rows(2).GetColumnError(3))
         Finally
             Input.Dispose()
         End Try
