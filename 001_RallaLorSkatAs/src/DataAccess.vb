@@ -38,7 +38,7 @@ Public Class DataAccess
     ''' <summary>
     ''' The steps run in ascending order and each one raises Version, so a database at version 0
     ''' passes through every step in one call. Each step also stores its new number in DBSystem
-    ''' itself.
+    ''' itself; step 2 stops before that when its column can't be added.
     ''' </summary>
     Private Shared Sub UpdateDatabase(ByVal Version As Integer)
         If Version < 1 Then
@@ -58,7 +58,8 @@ Public Class DataAccess
             Dim SQL As String
             'Add variant quadrupels
             SQL = "ALTER TABLE Tourneys ADD QuadTables INTEGER DEFAULT -1"
-            RunSQL(SQL)
+            ' Without the column the version stays, so the next check tries again.
+            If Not RunSQL(SQL) Then Exit Sub
 
             ' Rows that existed before the column was added may hold NULL, so they get the same -1
             ' as the default.
@@ -110,6 +111,7 @@ Public Class DataAccess
         If System.IO.File.Exists(Path) Then
             If MessageBox.Show("Die Standarddatenbank besteht bereits, soll diese überschrieben werden?" & vbNewLine & "Wählen Sie Nein, um die vorhandene Datenbank zu nutzen.", "Standarddatenbank erzeugen", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 'Use old, existing template
+                s.Close()
                 'Lösche Warnung
                 Settings.LastTourneyGUID = CStr(Settings.GetDefault("LastTourneyGUID"))
                 ' Settings.Database must be set before ConString. The setter runs CheckDatabase,
@@ -125,12 +127,16 @@ Public Class DataAccess
         ' FileMode.Create truncates a file that already exists.
         fsOutput = New FileStream(Path, FileMode.Create)
         Dim w As New BinaryWriter(fsOutput)
-        ' Copies one byte at a time until the resource stream reaches its end.
-        While s.Position < s.Length
-            w.Write(CByte(s.ReadByte()))
-        End While
-        w.Close()
-        fsOutput.Close()
+        Try
+            ' Copies one byte at a time until the resource stream reaches its end.
+            While s.Position < s.Length
+                w.Write(CByte(s.ReadByte()))
+            End While
+        Finally
+            w.Close()
+            fsOutput.Close()
+            s.Close()
+        End Try
 
         'Lösche Warnung
         Settings.LastTourneyGUID = CStr(Settings.GetDefault("LastTourneyGUID"))
@@ -210,7 +216,8 @@ Public Class DataAccess
 
     ''' <summary>
     ''' Opens a fresh connection for each statement and closes it afterwards. Errors are shown to
-    ''' the user and not rethrown, so a failed statement does not stop the ones that follow.
+    ''' the user and not rethrown, so a failed statement does not stop the ones that follow; the
+    ''' result is False then.
     ''' </summary>
     Public Shared Function RunSQL(ByVal SQL As String) As Boolean
         Dim success As Boolean = True
@@ -223,10 +230,10 @@ Public Class DataAccess
 
         Catch ex As Exception
             DBConnectErrorMsg(ex.Message)
-
+            success = False
         End Try
         Cmd.Connection.Close()
-        success = True
+        Return success
     End Function
 
 #End Region
