@@ -238,5 +238,6 @@ Partial Public Class frmPlayers
         If pi.ShowDialog = DialogResult.OK Then
             Me.UpdateListView()
         End If
+        pi.Dispose()
     End Sub
 End Class

@@ -8,7 +8,7 @@ Public Class frmStartUp
     Public Overloads Function ShowDialog(ByVal fMain As frmMain) As DialogResult
         Me.fMain = fMain
 
-        Me.ShowDialog()
+        Return Me.ShowDialog()
     End Function
 
     Private Sub frmStartUp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
