@@ -23,7 +23,8 @@ namespace RallaLor.Framework.Tests
         [Fact]
         public void MachineInfo_gives_this_machines_volume_serial_mac_and_cpu_id()
         {
-            Assert.Equal(Sh("stat -f -c %i /").ToUpper(), MachineInfo.GetVolumeSerial("C"));
+            // stat drops leading zeros of the 16 hex digits
+            Assert.Equal(Sh("stat -f -c %i /").ToUpper().PadLeft(16, '0'), MachineInfo.GetVolumeSerial("C"));
 
             // the first adapter (by interface index) but the loopback that has an IP address
             string adapter = Sh("ip -o addr show | awk '$2 != \\\"lo\\\" {print $2; exit}'");
