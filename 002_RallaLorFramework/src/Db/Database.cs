@@ -269,7 +269,7 @@ namespace RallaLor.Framework.Db
         /// <returns>the select statement</returns>
         private SqlStringBuilder GetSelectString(BaseDao dao)
         {
-            bool isFirstColumn = false;
+            bool hasColumns = false;
             SqlStringBuilder sqlString = new SqlStringBuilder();
 
             sqlString.Append("SELECT ");
@@ -279,11 +279,11 @@ namespace RallaLor.Framework.Db
             {
                 if (info.GetCustomAttributes(typeof(PersistentAttribute), false).Length > 0)
                 {
-                    if (isFirstColumn) sqlString.Append(",");
+                    if (hasColumns) sqlString.Append(",");
                     sqlString.Append("[");
                     sqlString.Append(info.Name);
                     sqlString.Append("]");
-                    isFirstColumn = true;
+                    hasColumns = true;
                 }
             }
 
