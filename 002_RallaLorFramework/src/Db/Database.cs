@@ -1000,7 +1000,7 @@ namespace RallaLor.Framework.Db
                     objectWithNaturalKeysOnly.GetType().GetProperty(naturalKey + "HasBeenSet").SetValue(objectWithNaturalKeysOnly, true, null);
                 }
                 // perform search
-                ResultSet result = (FindByCriteria((BaseDao)objectWithNaturalKeysOnly));
+                ResultSet result = FindByCriteria(objectWithNaturalKeysOnly);
                 if (result.Count > 0)
                 { // natural key already exists
                     throw new NaturalKeyException("Natural key already exists.", daoToSave.NaturalKeys());
