@@ -52,7 +52,7 @@ namespace RallaLor.Framework.Controls
                 {
                     return null;
                 }
-                DataGridViewCellStyle inheritedCellStyle = this.GetInheritedStyle((DataGridViewCellStyle)null, this.RowIndex, false);
+                DataGridViewCellStyle inheritedCellStyle = this.GetInheritedStyle(null, this.RowIndex, false);
                 return this.GetPrintValue(this.RowIndex, ref inheritedCellStyle, DataGridViewDataErrorContexts.Formatting);
 
 
@@ -65,7 +65,7 @@ namespace RallaLor.Framework.Controls
             {
                 return null;
             }
-            return this.GetPrintValue(this.GetValue(this.RowIndex), rowIndex, ref cellStyle, (TypeConverter)null, (TypeConverter)null, context);
+            return this.GetPrintValue(this.GetValue(this.RowIndex), rowIndex, ref cellStyle, null, null, context);
 
         }
 
