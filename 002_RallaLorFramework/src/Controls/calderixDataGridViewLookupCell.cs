@@ -75,11 +75,11 @@ namespace RallaLor.Framework.Controls
         /// </summary>
         protected virtual object GetPrintValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
         {
-            object value2 = base.GetValue(rowIndex);
+            object storedValue = base.GetValue(rowIndex);
 
             if (printLookupFunc != null)
             {
-                return printLookupFunc(value2);
+                return printLookupFunc(storedValue);
             }
             else
             {
