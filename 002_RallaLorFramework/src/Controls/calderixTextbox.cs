@@ -87,16 +87,16 @@ namespace RallaLor.Framework.Controls
 
         private bool mValidationCheck = false;
 
-        private IValidationCheckEventHandler mIsValid;
+        private IValidationCheckEventHandler mValidationCheckHandler;
         public event IValidationCheckEventHandler IValidationCheck
         {
             add
             {
-                mIsValid += value;
+                mValidationCheckHandler += value;
             }
             remove
             {
-                mIsValid -= value;
+                mValidationCheckHandler -= value;
             }
         }
 
@@ -153,9 +153,9 @@ namespace RallaLor.Framework.Controls
             {
                 if (mValidationCheck)
                 {
-                    if (mIsValid != null)
+                    if (mValidationCheckHandler != null)
                     {
-                        bool valid = mIsValid(this);
+                        bool valid = mValidationCheckHandler(this);
                         SetBackColor(!valid);
                         return valid;
                     }
