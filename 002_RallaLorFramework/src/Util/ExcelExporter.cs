@@ -378,9 +378,9 @@ namespace RallaLor.Framework.Util
             StringBuilder filterString = new StringBuilder();
 
             List<string> filterCriteria = new List<string>();
-            List<string> filterCritera2 = new List<string>();
+            List<string> filterToCells = new List<string>();
 
-            int hasFilterCriteria2 = 0;
+            int filterToValueCount = 0;
 
             // Filterkriterien von filterFrom und filterTo auslesen
             foreach (PropertyInfo setProperty in mFilterFrom.GetType().GetProperties())
@@ -421,12 +421,12 @@ namespace RallaLor.Framework.Util
                                 cell += Esc(propSet.GetValue(mFilterTo, null) == null ? "" : propSet.GetValue(mFilterTo, null).ToString());
                                 cell += "</td>";
 
-                                filterCritera2.Add(cell);
-                                hasFilterCriteria2++;
+                                filterToCells.Add(cell);
+                                filterToValueCount++;
                             }
                             else
                             {
-                                filterCritera2.Add("<td></td>");
+                                filterToCells.Add("<td></td>");
                             }
                         }
                     }
@@ -434,11 +434,11 @@ namespace RallaLor.Framework.Util
             }
 
             // Filterkriterien-Tabelle anlegen
-            if (filterCriteria.Count > 0 || hasFilterCriteria2 > 0)
+            if (filterCriteria.Count > 0 || filterToValueCount > 0)
             {
                 // Three columns for name, from and to only when some to-value is set; otherwise
                 // name and from only.
-                if (filterCriteria.Count > 0 && hasFilterCriteria2 > 0)
+                if (filterCriteria.Count > 0 && filterToValueCount > 0)
                 {
                     filterString.Append("<tr><th colspan=\"3\">");
                  }
@@ -456,9 +456,9 @@ namespace RallaLor.Framework.Util
                     
                     // The to-cells are left out entirely when no to-value was set, so the table
                     // stays two columns wide.
-                    if (hasFilterCriteria2 > 0)
+                    if (filterToValueCount > 0)
                     {
-                        filterString.Append(filterCritera2[i]);
+                        filterString.Append(filterToCells[i]);
                     }
                     filterString.Append("</tr>");
                 }
