@@ -1,4 +1,4 @@
-Imports sxpFramework.Base.DB
+Imports RallaLor.Framework.Db
 Partial Public Class SkatAsModule
 
 

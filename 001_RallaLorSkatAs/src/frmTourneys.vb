@@ -1,4 +1,4 @@
-Imports RallaLor.sxnDatabit
+Imports RallaLor.Framework.Db
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf
 
