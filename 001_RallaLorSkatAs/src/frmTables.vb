@@ -512,21 +512,21 @@ Public Class frmTables
     Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp.Click
         If lsvPlayers.SelectedItems.Count > 0 Then
             Dim Result As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.SelectedItems(0).Tag.ToString))
-            Dim Result2 As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index - 1).Tag.ToString))
+            Dim NeighbourResult As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index - 1).Tag.ToString))
             ' Swaps the two TablePosition values, then derives Writer again so the score sheet
             ' follows position 1.
             Dim TempPos As Integer = Result.TablePosition
-            Result.TablePosition = Result2.TablePosition
+            Result.TablePosition = NeighbourResult.TablePosition
             If Result.TablePosition = 1 Then
                 Result.Writer = True
             Else
                 Result.Writer = False
             End If
-            Result2.TablePosition = TempPos
-            If Result2.TablePosition = 1 Then
-                Result2.Writer = True
+            NeighbourResult.TablePosition = TempPos
+            If NeighbourResult.TablePosition = 1 Then
+                NeighbourResult.Writer = True
             Else
-                Result2.Writer = False
+                NeighbourResult.Writer = False
             End If
 
             Dim ndx As Integer = lsvPlayers.SelectedItems(0).Index
@@ -543,19 +543,19 @@ Public Class frmTables
     Private Sub btnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown.Click
         If lsvPlayers.SelectedItems.Count > 0 Then
             Dim Result As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.SelectedItems(0).Tag.ToString))
-            Dim Result2 As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index + 1).Tag.ToString))
+            Dim NeighbourResult As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index + 1).Tag.ToString))
             Dim TempPos As Integer = Result.TablePosition
-            Result.TablePosition = Result2.TablePosition
+            Result.TablePosition = NeighbourResult.TablePosition
             If Result.TablePosition = 1 Then
                 Result.Writer = True
             Else
                 Result.Writer = False
             End If
-            Result2.TablePosition = TempPos
-            If Result2.TablePosition = 1 Then
-                Result2.Writer = True
+            NeighbourResult.TablePosition = TempPos
+            If NeighbourResult.TablePosition = 1 Then
+                NeighbourResult.Writer = True
             Else
-                Result2.Writer = False
+                NeighbourResult.Writer = False
             End If
 
             Dim ndx As Integer = lsvPlayers.SelectedItems(0).Index
