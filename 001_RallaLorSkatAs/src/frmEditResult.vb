@@ -182,7 +182,7 @@ Public Class frmEditResult
         Dim Won As Integer
         Dim Lost As Integer
         Dim Player As Integer
-        Dim Faction As Integer
+        Dim Factor As Integer
         Dim Points As Integer
 
         ' With all three inputs empty, the total is cleared too. On OK, an empty total writes NULL
@@ -224,15 +224,15 @@ Public Class frmEditResult
         ' The factor depends on the number of players: 30 when the fourth row is shown, 40 with
         ' three players.
         If pnlPlayer4.Visible Then
-            Faction = 30
+            Factor = 30
         Else
-            Faction = 40
+            Factor = 40
         End If
 
         ' The score is Points + max(Won - Lost, 0) * 50 + (games lost by the other players) *
-        ' Faction. With three players, Points 1000, Won 5, Lost 2 and 3 games lost by the others,
+        ' Factor. With three players, Points 1000, Won 5, Lost 2 and 3 games lost by the others,
         ' that is 1000 + 3 * 50 + 3 * 40 = 1270.
-        Total = ((Points + (CInt(IIf(Won - Lost < 0, 0, Won - Lost)) * 50) + (Total * Faction)))
+        Total = ((Points + (CInt(IIf(Won - Lost < 0, 0, Won - Lost)) * 50) + (Total * Factor)))
 
         txtTotal(Spieler).Text = Total.ToString
     End Sub
