@@ -192,13 +192,13 @@ Public Class frmOverview
         RootNode_PCount.SelectedImageIndex = 3
         'With TreeNode "Players"
         For Each dr In dt.Rows
-            Dim SeriesNode As TreeNode = RootNode_PCount.Nodes.Add(dr.Item("LastName").ToString & ", " & dr.Item("FirstName").ToString)
+            Dim PlayerNode As TreeNode = RootNode_PCount.Nodes.Add(dr.Item("LastName").ToString & ", " & dr.Item("FirstName").ToString)
             ' The player node carries only the player GUID. The tourney comes from Tourney_GUID
             ' when results are loaded.
-            SeriesNode.Tag = New Node(Node.NodeType.Player, dr.Item("Player_GUID"))
-            SeriesNode.ImageIndex = 3
-            SeriesNode.SelectedImageIndex = 3
-            SeriesNode = Nothing
+            PlayerNode.Tag = New Node(Node.NodeType.Player, dr.Item("Player_GUID"))
+            PlayerNode.ImageIndex = 3
+            PlayerNode.SelectedImageIndex = 3
+            PlayerNode = Nothing
         Next
 
         Dim SeriesCount As Integer, TableCount As Integer
