@@ -240,11 +240,11 @@ Public Class frmOverview
             Dim P As New Print
             Select Case n.Type
                 Case Node.NodeType.Total
-                    P.PrintResult(CType(n.GUID, System.Guid))
+                    P.PrintResult(n.GUID)
                 Case Node.NodeType.Series
-                    P.PrintResult(CType(n.GUID, System.Guid), n.Series)
+                    P.PrintResult(n.GUID, n.Series)
                 Case Node.NodeType.Table
-                    P.PrintResult(CType(n.GUID, System.Guid), n.Series, n.Table)
+                    P.PrintResult(n.GUID, n.Series, n.Table)
             End Select
     End Sub
 
