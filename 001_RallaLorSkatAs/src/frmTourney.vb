@@ -222,7 +222,7 @@ Public Class frmTourney
     Private Sub FillSeries()
         cmbSeries.BeginUpdate()
         cmbSeries.Items.Clear()
-        cmbSeries.Items.Add(CType("1", String))
+        cmbSeries.Items.Add("1")
         ' SeriesCount gives the number of series. The items "2" up to that count follow the fixed
         ' "1", so a count of 0 or 1 still lists series 1.
         For a As Integer = 1 To DataAccess.SeriesCount(Tourney_GUID) - 1
