@@ -241,7 +241,7 @@ Public Class frmTourney
         Dim PlayerDT As DataTable
         Dim ResultRow As dsSkatAs.ResultsRow
         Dim item As ListViewItem, subitem As ListViewItem.ListViewSubItem
-        Dim span As ColorChanger
+        Dim cc As ColorChanger
         Dim wb As New WhereBuilder
         wb.Add("Tourney_GUID", Tourney_GUID.ToString, WhereBuilder.Fieldtype.GUID)
         wb.Add("Series", cmbSeries.SelectedItem.ToString, WhereBuilder.Fieldtype.Numeric)
@@ -298,12 +298,12 @@ Public Class frmTourney
                     ' style used instead.
                     item.UseItemStyleForSubItems = False
                     subitem = item.SubItems.Add(CType(ResultRow.GetParentRow("PlayersRel"), dsSkatAs.PlayersRow).LastName & ", " & CType(ResultRow.GetParentRow("PlayersRel"), dsSkatAs.PlayersRow).FirstName)
-                    span = New ColorChanger
-                    subitem.BackColor = span.Color
+                    cc = New ColorChanger
+                    subitem.BackColor = cc.Color
                     subitem = Nothing
                     If ResultRow.IsTotalPointsNull Then
                         subitem = item.SubItems.Add("")
-                        subitem.BackColor = span.ColorWithoutChange
+                        subitem.BackColor = cc.ColorWithoutChange
                         subitem = Nothing
                         ' Image 1 marks a table with at least one missing points total. Image 0
                         ' stays only when all totals are entered.
@@ -311,23 +311,23 @@ Public Class frmTourney
                         SeriesComplete = False
                     Else
                         subitem = item.SubItems.Add(ResultRow.TotalPoints.ToString)
-                        subitem.BackColor = span.ColorWithoutChange
+                        subitem.BackColor = cc.ColorWithoutChange
                         subitem = Nothing
                         AtLeastOneResult = True
                     End If
                 Else
                     subitem = item.SubItems.Add(CType(ResultRow.GetParentRow("PlayersRel"), dsSkatAs.PlayersRow).LastName & ", " & CType(ResultRow.GetParentRow("PlayersRel"), dsSkatAs.PlayersRow).FirstName)
-                    subitem.BackColor = span.Color
+                    subitem.BackColor = cc.Color
                     subitem = Nothing
                     If ResultRow.IsTotalPointsNull Then
                         subitem = item.SubItems.Add("")
-                        subitem.BackColor = span.ColorWithoutChange
+                        subitem.BackColor = cc.ColorWithoutChange
                         subitem = Nothing
                         item.ImageIndex = 1
                         SeriesComplete = False
                     Else
                         subitem = item.SubItems.Add(ResultRow.TotalPoints.ToString)
-                        subitem.BackColor = span.ColorWithoutChange
+                        subitem.BackColor = cc.ColorWithoutChange
                         subitem = Nothing
                         AtLeastOneResult = True
                     End If
