@@ -140,7 +140,7 @@ Public Class frmTables
     Private Sub FillPlayers(ByVal TischNr As Integer)
         Me.Cursor = Cursors.WaitCursor
         Dim ResultRow As dsSkatAs.ResultsRow
-        Dim FreePlayerItem As ListViewItem
+        Dim PlayerItem As ListViewItem
         Dim Players(4) As dsSkatAs.ResultsRow
         Dim PlayerRow As dsSkatAs.PlayersRow
         Headline.Caption = "Spieler an Tisch " & CType(lsvTables.Items(TischNr - 1).Tag, AssignPlayerTable).TableNumber.ToString
@@ -159,9 +159,9 @@ Public Class frmTables
         For Each ResultRow In Players
             If ResultRow IsNot Nothing Then
                 PlayerRow = DataAccess.PlayerLookUp(ResultRow.Player_GUID)
-                FreePlayerItem = lsvPlayers.Items.Add(PlayerRow.LastName & ", " & PlayerRow.FirstName)
-                FreePlayerItem.ImageIndex = 0
-                FreePlayerItem.Tag = ResultRow.Result_GUID
+                PlayerItem = lsvPlayers.Items.Add(PlayerRow.LastName & ", " & PlayerRow.FirstName)
+                PlayerItem.ImageIndex = 0
+                PlayerItem.Tag = ResultRow.Result_GUID
             End If
         Next
         lsvPlayers.EndUpdate()
