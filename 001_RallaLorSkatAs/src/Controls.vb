@@ -16,8 +16,8 @@ Public Class ProgressStatusBar
             Dim boldFont As Font
             Dim Panel As ProgressPanel
             Dim Brush As SolidBrush
-            Dim lv As Integer
-            lv = 0
+            Dim FillWidth As Integer
+            FillWidth = 0
             Panel = CType(StatusBarDrawItemEventArgs.Panel, ProgressPanel)
             ' With Value at or below Minimum, no auto text and no PanelText, the panel is left to
             ' the base drawing.
@@ -25,11 +25,11 @@ Public Class ProgressStatusBar
                 If Panel.Value > Panel.Minimum Then
                     ' The fill width is scaled to the panel's width, e.g. Value 25, Maximum 100,
                     ' Width 200 gives 50 px. Maximum must not be zero.
-                    lv = CInt((Panel.Value / Panel.Maximum) * Panel.Width)
+                    FillWidth = CInt((Panel.Value / Panel.Maximum) * Panel.Width)
                 End If
                 rec = StatusBarDrawItemEventArgs.Bounds
                 Brush = New SolidBrush(Panel.ForeColor)
-                rec.Width = lv
+                rec.Width = FillWidth
                 StatusBarDrawItemEventArgs.Graphics.FillRectangle(Brush, rec)
                 boldFont = New Font(StatusBarDrawItemEventArgs.Font, FontStyle.Bold)
 
