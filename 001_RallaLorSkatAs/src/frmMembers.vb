@@ -352,15 +352,15 @@ Public Class frmMembers
 
         ' Create a new DataObject.
         Dim DragData As New DataObject
-        Dim TourneyList As New ArrayList
-        Dim TourneyItem As ListViewItem
+        Dim PlayerList As New ArrayList
+        Dim PlayerItem As ListViewItem
 
         ' Tag (IDs) auslesen
-        For Each TourneyItem In TheListView.SelectedItems
-            TourneyList.Add(TourneyItem.Tag)
+        For Each PlayerItem In TheListView.SelectedItems
+            PlayerList.Add(PlayerItem.Tag)
         Next
 
-        DragData.SetData("FPlayer_GUIDs", TourneyList)
+        DragData.SetData("FPlayer_GUIDs", PlayerList)
 
         ' Set the drag operation and start dragging.
         Dim DragEffect As DragDropEffects = DragDropEffects.Move
@@ -401,15 +401,15 @@ Public Class frmMembers
 
         ' Create a new DataObject.
         Dim DragData As New DataObject
-        Dim TourneyList As New ArrayList
-        Dim TourneyItem As ListViewItem
+        Dim PlayerList As New ArrayList
+        Dim PlayerItem As ListViewItem
 
         ' Tag (IDs) auslesen
-        For Each TourneyItem In TheListView.SelectedItems
-            TourneyList.Add(TourneyItem.Tag)
+        For Each PlayerItem In TheListView.SelectedItems
+            PlayerList.Add(PlayerItem.Tag)
         Next
 
-        DragData.SetData("MPlayer_GUIDs", TourneyList)
+        DragData.SetData("MPlayer_GUIDs", PlayerList)
 
         ' Set the drag operation and start dragging.
         Dim DragEffect As DragDropEffects = DragDropEffects.Move
