@@ -30,39 +30,39 @@ Public Class DataCreator
     End Sub
 
     Public Sub AddDataTable(ByVal DT As DataTable, ByVal TableName As String)
-        Dim x As New DataSet()
-        x.DataSetName = "tabledata"
+        Dim DS As New DataSet()
+        DS.DataSetName = "tabledata"
         ' A copy is renamed and added: the caller's table keeps its name, and one without a
         ' DataSet stays free to join one later (a DataTable can belong to only one DataSet).
         Dim table As DataTable = DT.Copy()
         table.TableName = "element"
-        x.Tables.Add(table)
+        DS.Tables.Add(table)
 
-        Dim up, down As XmlNode
-        down = xml.CreateElement(TableName)
+        Dim MetaNode, TableNode As XmlNode
+        TableNode = xml.CreateElement(TableName)
         ' Yields tabledata wrapping one element node per row.
-        down.InnerXml = x.GetXml
+        TableNode.InnerXml = DS.GetXml
 
-        up = xml.CreateElement("tablemeta")
+        MetaNode = xml.CreateElement("tablemeta")
         Dim meta As XmlNode
         meta = xml.CreateElement("columns")
         meta.InnerXml = DT.Columns.Count
-        up.AppendChild(meta)
+        MetaNode.AppendChild(meta)
 
         meta = xml.CreateElement("rows")
         meta.InnerXml = DT.Rows.Count
-        up.AppendChild(meta)
+        MetaNode.AppendChild(meta)
         meta = xml.CreateElement("filled")
         If DT.Rows.Count > 0 Then
             meta.InnerXml = "true"
         Else
             meta.InnerXml = "false"
         End If
-        up.AppendChild(meta)
+        MetaNode.AppendChild(meta)
 
         ' The tablemeta summary becomes the first child, ahead of the tabledata.
-        down.InsertBefore(up, down.FirstChild)
-        root.AppendChild(down)
+        TableNode.InsertBefore(MetaNode, TableNode.FirstChild)
+        root.AppendChild(TableNode)
     End Sub
 
     Public Sub AddDataSet(ByVal DS As DataSet)
