@@ -114,10 +114,9 @@ Public Class frmPrintPlayerLists
   Private Sub frmPrintPlayerLists_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' alle installierten Drucker suchen und anzeigen
     With Me.cboPrinters
-      Dim i As String
-      For Each i In PrinterSettings.InstalledPrinters
-        Dim _NewPrinter As String = i
-        .Items.Add(_NewPrinter)
+      Dim PrinterName As String
+      For Each PrinterName In PrinterSettings.InstalledPrinters
+        .Items.Add(PrinterName)
       Next
 
       If .Items.Count > 0 Then
