@@ -405,15 +405,15 @@ Public Class frmPrintPlayerLists
 
     '********************************************************************************
     Dim r As dsSkatAs.ResultsRow
-    Dim friendrows() As DataRow
+    Dim TableRows() As DataRow
     Dim row As Object
 
     ' Names come only from Results rows whose TableNumber equals the page number. Results rows are
     ' loaded only by the tournament overload of ShowDialog.
-    friendrows = Me.ds.Tables("Results").Select("TableNumber=" & CStr(m_intCurrentPage))
+    TableRows = Me.ds.Tables("Results").Select("TableNumber=" & CStr(m_intCurrentPage))
 
     Dim n As Integer = 0
-    For Each row In friendrows
+    For Each row In TableRows
       r = row
       Dim vName As String = CType(r.GetParentRow("PlayersRel"), dsSkatAs.PlayersRow).FirstName
       Dim nName As String = CType(r.GetParentRow("PlayersRel"), dsSkatAs.PlayersRow).LastName
