@@ -95,17 +95,17 @@ Public Class frmTables
         Me.Cursor = Cursors.WaitCursor
         Dim ResultRow As dsSkatAs.ResultsRow
         Dim TableItem As ListViewItem
-        Dim CountPlayerAtTable As Integer
+        Dim TableNumber As Integer
         lsvTables.BeginUpdate()
         lsvTables.Items.Clear()
         ' Four-seat tables come first and are numbered from 1; the three-seat tables continue the
         ' numbering.
-        For CountPlayerAtTable = 1 To Common.GetVierer(ResultsDT.Rows.Count, ViererManuell)
-            TableItem = lsvTables.Items.Add("Tisch " & CountPlayerAtTable)
-            TableItem.Tag = New AssignPlayerTable(4, CountPlayerAtTable)
+        For TableNumber = 1 To Common.GetVierer(ResultsDT.Rows.Count, ViererManuell)
+            TableItem = lsvTables.Items.Add("Tisch " & TableNumber)
+            TableItem.Tag = New AssignPlayerTable(4, TableNumber)
             For Each ResultRow In ResultsDT.Rows
                 If Not ResultRow.IsTableNumberNull Then
-                    If ResultRow.TableNumber = CountPlayerAtTable Then
+                    If ResultRow.TableNumber = TableNumber Then
                         CType(TableItem.Tag, AssignPlayerTable).PlayerCount += 1
                     End If
                 End If
@@ -117,12 +117,12 @@ Public Class frmTables
         ' After the first loop the counter is one past the last four-seat table, and the upper
         ' bound is evaluated once. With 3 four-seat and 2 three-seat tables this runs from 4 to 2
         ' + 4 - 1 = 5.
-        For CountPlayerAtTable = CountPlayerAtTable To Common.GetDreier(ResultsDT.Rows.Count, ViererManuell) + CountPlayerAtTable - 1
-            TableItem = lsvTables.Items.Add("Tisch " & CountPlayerAtTable)
-            TableItem.Tag = New AssignPlayerTable(3, CountPlayerAtTable)
+        For TableNumber = TableNumber To Common.GetDreier(ResultsDT.Rows.Count, ViererManuell) + TableNumber - 1
+            TableItem = lsvTables.Items.Add("Tisch " & TableNumber)
+            TableItem.Tag = New AssignPlayerTable(3, TableNumber)
             For Each ResultRow In ResultsDT.Rows
                 If Not ResultRow.IsTableNumberNull Then
-                    If ResultRow.TableNumber = CountPlayerAtTable Then
+                    If ResultRow.TableNumber = TableNumber Then
                         CType(TableItem.Tag, AssignPlayerTable).PlayerCount += 1
                     End If
                 End If
