@@ -95,17 +95,17 @@ Public Class frmTables
         Me.Cursor = Cursors.WaitCursor
         Dim ResultRow As dsSkatAs.ResultsRow
         Dim TableItem As ListViewItem
-        Dim CountPlayerAtTable As Integer
+        Dim TableNumber As Integer
         lsvTables.BeginUpdate()
         lsvTables.Items.Clear()
         ' Four-seat tables come first and are numbered from 1; the three-seat tables continue the
         ' numbering.
-        For CountPlayerAtTable = 1 To Common.GetVierer(ResultsDT.Rows.Count, ViererManuell)
-            TableItem = lsvTables.Items.Add("Tisch " & CountPlayerAtTable)
-            TableItem.Tag = New AssignPlayerTable(4, CountPlayerAtTable)
+        For TableNumber = 1 To Common.GetVierer(ResultsDT.Rows.Count, ViererManuell)
+            TableItem = lsvTables.Items.Add("Tisch " & TableNumber)
+            TableItem.Tag = New AssignPlayerTable(4, TableNumber)
             For Each ResultRow In ResultsDT.Rows
                 If Not ResultRow.IsTableNumberNull Then
-                    If ResultRow.TableNumber = CountPlayerAtTable Then
+                    If ResultRow.TableNumber = TableNumber Then
                         CType(TableItem.Tag, AssignPlayerTable).PlayerCount += 1
                     End If
                 End If
@@ -117,12 +117,12 @@ Public Class frmTables
         ' After the first loop the counter is one past the last four-seat table, and the upper
         ' bound is evaluated once. With 3 four-seat and 2 three-seat tables this runs from 4 to 2
         ' + 4 - 1 = 5.
-        For CountPlayerAtTable = CountPlayerAtTable To Common.GetDreier(ResultsDT.Rows.Count, ViererManuell) + CountPlayerAtTable - 1
-            TableItem = lsvTables.Items.Add("Tisch " & CountPlayerAtTable)
-            TableItem.Tag = New AssignPlayerTable(3, CountPlayerAtTable)
+        For TableNumber = TableNumber To Common.GetDreier(ResultsDT.Rows.Count, ViererManuell) + TableNumber - 1
+            TableItem = lsvTables.Items.Add("Tisch " & TableNumber)
+            TableItem.Tag = New AssignPlayerTable(3, TableNumber)
             For Each ResultRow In ResultsDT.Rows
                 If Not ResultRow.IsTableNumberNull Then
-                    If ResultRow.TableNumber = CountPlayerAtTable Then
+                    If ResultRow.TableNumber = TableNumber Then
                         CType(TableItem.Tag, AssignPlayerTable).PlayerCount += 1
                     End If
                 End If
@@ -140,7 +140,7 @@ Public Class frmTables
     Private Sub FillPlayers(ByVal TischNr As Integer)
         Me.Cursor = Cursors.WaitCursor
         Dim ResultRow As dsSkatAs.ResultsRow
-        Dim FreePlayerItem As ListViewItem
+        Dim PlayerItem As ListViewItem
         Dim Players(4) As dsSkatAs.ResultsRow
         Dim PlayerRow As dsSkatAs.PlayersRow
         Headline.Caption = "Spieler an Tisch " & CType(lsvTables.Items(TischNr - 1).Tag, AssignPlayerTable).TableNumber.ToString
@@ -159,9 +159,9 @@ Public Class frmTables
         For Each ResultRow In Players
             If ResultRow IsNot Nothing Then
                 PlayerRow = DataAccess.PlayerLookUp(ResultRow.Player_GUID)
-                FreePlayerItem = lsvPlayers.Items.Add(PlayerRow.LastName & ", " & PlayerRow.FirstName)
-                FreePlayerItem.ImageIndex = 0
-                FreePlayerItem.Tag = ResultRow.Result_GUID
+                PlayerItem = lsvPlayers.Items.Add(PlayerRow.LastName & ", " & PlayerRow.FirstName)
+                PlayerItem.ImageIndex = 0
+                PlayerItem.Tag = ResultRow.Result_GUID
             End If
         Next
         lsvPlayers.EndUpdate()
@@ -512,21 +512,21 @@ Public Class frmTables
     Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp.Click
         If lsvPlayers.SelectedItems.Count > 0 Then
             Dim Result As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.SelectedItems(0).Tag.ToString))
-            Dim Result2 As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index - 1).Tag.ToString))
+            Dim NeighbourResult As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index - 1).Tag.ToString))
             ' Swaps the two TablePosition values, then derives Writer again so the score sheet
             ' follows position 1.
             Dim TempPos As Integer = Result.TablePosition
-            Result.TablePosition = Result2.TablePosition
+            Result.TablePosition = NeighbourResult.TablePosition
             If Result.TablePosition = 1 Then
                 Result.Writer = True
             Else
                 Result.Writer = False
             End If
-            Result2.TablePosition = TempPos
-            If Result2.TablePosition = 1 Then
-                Result2.Writer = True
+            NeighbourResult.TablePosition = TempPos
+            If NeighbourResult.TablePosition = 1 Then
+                NeighbourResult.Writer = True
             Else
-                Result2.Writer = False
+                NeighbourResult.Writer = False
             End If
 
             Dim ndx As Integer = lsvPlayers.SelectedItems(0).Index
@@ -543,19 +543,19 @@ Public Class frmTables
     Private Sub btnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown.Click
         If lsvPlayers.SelectedItems.Count > 0 Then
             Dim Result As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.SelectedItems(0).Tag.ToString))
-            Dim Result2 As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index + 1).Tag.ToString))
+            Dim NeighbourResult As dsSkatAs.ResultsRow = ResultsDT.FindByResult_GUID(New System.Guid(lsvPlayers.Items(lsvPlayers.SelectedItems(0).Index + 1).Tag.ToString))
             Dim TempPos As Integer = Result.TablePosition
-            Result.TablePosition = Result2.TablePosition
+            Result.TablePosition = NeighbourResult.TablePosition
             If Result.TablePosition = 1 Then
                 Result.Writer = True
             Else
                 Result.Writer = False
             End If
-            Result2.TablePosition = TempPos
-            If Result2.TablePosition = 1 Then
-                Result2.Writer = True
+            NeighbourResult.TablePosition = TempPos
+            If NeighbourResult.TablePosition = 1 Then
+                NeighbourResult.Writer = True
             Else
-                Result2.Writer = False
+                NeighbourResult.Writer = False
             End If
 
             Dim ndx As Integer = lsvPlayers.SelectedItems(0).Index
