@@ -88,9 +88,6 @@ Public Class frmMembers
                                 "WHERE " & WhereSQL.Text
         ResultsDT = DataAccess.GetResultDT(SQLText)
 
-        ' Auslistungsobjekt erstellen
-        Dim LLC As New ColorChanger
-
         lsvMembers.BeginUpdate()
 
         ' Daten auflisten

@@ -238,7 +238,6 @@ Public Class frmTourney
         Me.Cursor = Cursors.WaitCursor
         Dim ResultsDT As dsSkatAs.ResultsDataTable
         Dim TmpDS As New dsSkatAs
-        Dim PlayerDT As DataTable
         Dim ResultRow As dsSkatAs.ResultsRow
         Dim item As ListViewItem, subitem As ListViewItem.ListViewSubItem
         Dim cc As ColorChanger
